@@ -1,0 +1,43 @@
+namespace WAVEEXCONTROLLib
+{
+	/// <summary>
+	/// Each delegate below takes the same parameters as the matching method of _IWaveExCtrlEvents,
+	/// so an incoming event call can be passed on to it unchanged.
+	/// </summary>
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnPlayDoneEventHandler();
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnRecordDoneEventHandler();
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnWaveInDataReadyEventHandler();
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnWaveOutRequestDataEventHandler();
+
+	/// <summary>
+	/// Message keeps the BStr marshalling used by OnDebug, so the string arrives the same way as on
+	/// the event interface.
+	/// </summary>
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnDebugEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Message, int lRefCode);
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnRecordTimeOutEventHandler();
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnConvertProgressEventHandler(int nProgress, int nProgressMax);
+
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
+	public delegate void _IWaveExCtrlEvents_OnPositionChangeEventHandler(int NewPosition, int OldPosition);
+
+}
