@@ -327,4 +327,89 @@ namespace AxTONEDECODERLib
     public delegate void _IPhoneToneDecoderEvents_OnToneDetectedEventHandler(object sender, _IPhoneToneDecoderEvents_OnToneDetectedEvent e);
     
     public delegate void _IPhoneToneDecoderEvents_OnVMWIEventHandler(object sender, _IPhoneToneDecoderEvents_OnVMWIEvent e);
+
+    /// <summary>
+    /// The control wrapper: each control event is a .NET event, raised by the multicaster through
+    /// the matching RaiseOnOn method with the wrapper as sender.
+    /// </summary>
+    public class AxPhoneToneDecoder : System.Windows.Forms.Control {
+        
+        public event _IPhoneToneDecoderEvents_OnDTMFEventHandler OnDTMF;
+        
+        public event _IPhoneToneDecoderEvents_OnSilenceStartEventHandler OnSilenceStart;
+        
+        public event _IPhoneToneDecoderEvents_OnSilenceEndEventHandler OnSilenceEnd;
+        
+        public event _IPhoneToneDecoderEvents_OnFrequencyDetectedEventHandler OnFrequencyDetected;
+        
+        public event System.EventHandler OnSpectrumData;
+        
+        public event _IPhoneToneDecoderEvents_OnTTYEventHandler OnTTY;
+        
+        public event _IPhoneToneDecoderEvents_OnCallerIDEventHandler OnCallerID;
+        
+        public event _IPhoneToneDecoderEvents_OnDebugEventHandler OnDebug;
+        
+        public event _IPhoneToneDecoderEvents_OnToneDetectedEventHandler OnToneDetected;
+        
+        public event _IPhoneToneDecoderEvents_OnMFEventHandler OnMF;
+        
+        public event _IPhoneToneDecoderEvents_OnPagingEventHandler OnPaging;
+        
+        public event _IPhoneToneDecoderEvents_OnSAMEEventHandler OnSAME;
+        
+        public event _IPhoneToneDecoderEvents_OnVMWIEventHandler OnVMWI;
+        
+        internal void RaiseOnOnDTMF(object sender, _IPhoneToneDecoderEvents_OnDTMFEvent e) {
+            if (this.OnDTMF != null) this.OnDTMF(sender, e);
+        }
+        
+        internal void RaiseOnOnSilenceStart(object sender, _IPhoneToneDecoderEvents_OnSilenceStartEvent e) {
+            if (this.OnSilenceStart != null) this.OnSilenceStart(sender, e);
+        }
+        
+        internal void RaiseOnOnSilenceEnd(object sender, _IPhoneToneDecoderEvents_OnSilenceEndEvent e) {
+            if (this.OnSilenceEnd != null) this.OnSilenceEnd(sender, e);
+        }
+        
+        internal void RaiseOnOnFrequencyDetected(object sender, _IPhoneToneDecoderEvents_OnFrequencyDetectedEvent e) {
+            if (this.OnFrequencyDetected != null) this.OnFrequencyDetected(sender, e);
+        }
+        
+        internal void RaiseOnOnSpectrumData(object sender, System.EventArgs e) {
+            if (this.OnSpectrumData != null) this.OnSpectrumData(sender, e);
+        }
+        
+        internal void RaiseOnOnTTY(object sender, _IPhoneToneDecoderEvents_OnTTYEvent e) {
+            if (this.OnTTY != null) this.OnTTY(sender, e);
+        }
+        
+        internal void RaiseOnOnCallerID(object sender, _IPhoneToneDecoderEvents_OnCallerIDEvent e) {
+            if (this.OnCallerID != null) this.OnCallerID(sender, e);
+        }
+        
+        internal void RaiseOnOnDebug(object sender, _IPhoneToneDecoderEvents_OnDebugEvent e) {
+            if (this.OnDebug != null) this.OnDebug(sender, e);
+        }
+        
+        internal void RaiseOnOnToneDetected(object sender, _IPhoneToneDecoderEvents_OnToneDetectedEvent e) {
+            if (this.OnToneDetected != null) this.OnToneDetected(sender, e);
+        }
+        
+        internal void RaiseOnOnMF(object sender, _IPhoneToneDecoderEvents_OnMFEvent e) {
+            if (this.OnMF != null) this.OnMF(sender, e);
+        }
+        
+        internal void RaiseOnOnPaging(object sender, _IPhoneToneDecoderEvents_OnPagingEvent e) {
+            if (this.OnPaging != null) this.OnPaging(sender, e);
+        }
+        
+        internal void RaiseOnOnSAME(object sender, _IPhoneToneDecoderEvents_OnSAMEEvent e) {
+            if (this.OnSAME != null) this.OnSAME(sender, e);
+        }
+        
+        internal void RaiseOnOnVMWI(object sender, _IPhoneToneDecoderEvents_OnVMWIEvent e) {
+            if (this.OnVMWI != null) this.OnVMWI(sender, e);
+        }
+    }
 }

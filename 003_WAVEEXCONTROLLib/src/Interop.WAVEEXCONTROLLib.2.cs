@@ -81,5 +81,21 @@ namespace WAVEEXCONTROLLib
 		[System.Runtime.InteropServices.TypeLibFuncAttribute(((short)(64)))]
 		[System.Runtime.InteropServices.DispIdAttribute(35)]
 		public virtual extern void SetDestination(int Receiver, int pCBFun, ref int phWnd);
+		
+		public virtual extern event _IWaveExCtrlEvents_OnPlayDoneEventHandler OnPlayDone;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnRecordDoneEventHandler OnRecordDone;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnWaveInDataReadyEventHandler OnWaveInDataReady;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnWaveOutRequestDataEventHandler OnWaveOutRequestData;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnDebugEventHandler OnDebug;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnRecordTimeOutEventHandler OnRecordTimeOut;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnConvertProgressEventHandler OnConvertProgress;
+		
+		public virtual extern event _IWaveExCtrlEvents_OnPositionChangeEventHandler OnPositionChange;
 	}
 }

@@ -229,6 +229,29 @@ namespace WAVEEXCONTROLLib
 namespace WAVEEXCONTROLLib
 {
     /// <summary>
+    /// The control's coclass interface: `new WaveExCtrl()` creates a WaveExCtrlClass.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.GuidAttribute("A56B53BD-C9A3-4C28-AF2A-7BB9DA97D2CF")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(WaveExCtrlClass))]
+    public interface WaveExCtrl : IWaveExCtrl, _IWaveExCtrlEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// The format object's coclass interface: `new WaveFormat()` creates a WaveFormatClass.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.GuidAttribute("C83CA30F-9258-4AC6-B163-CBD48E8348AD")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(WaveFormatClass))]
+    public interface WaveFormat : IWaveFormat
+    {
+    }
+}
+
+namespace WAVEEXCONTROLLib
+{
+    /// <summary>
     /// IWaveFormat, WaveFormat API for using API clients.
     /// </summary>
     [System.Runtime.InteropServices.ComImport]

@@ -5,19 +5,15 @@ namespace WAVEEXCONTROLLib
 	/// so an incoming event call can be passed on to it unchanged.
 	/// </summary>
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnPlayDoneEventHandler();
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnRecordDoneEventHandler();
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnWaveInDataReadyEventHandler();
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnWaveOutRequestDataEventHandler();
 
 	/// <summary>
@@ -25,19 +21,33 @@ namespace WAVEEXCONTROLLib
 	/// the event interface.
 	/// </summary>
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnDebugEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Message, int lRefCode);
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnRecordTimeOutEventHandler();
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnConvertProgressEventHandler(int nProgress, int nProgressMax);
 
 	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(16)))]
 	public delegate void _IWaveExCtrlEvents_OnPositionChangeEventHandler(int NewPosition, int OldPosition);
+
+	/// <summary>
+	/// The control's events as .NET events. The provider registered here connects a sink to the
+	/// control's connection point for each handler added.
+	/// </summary>
+	[System.Runtime.InteropServices.ComVisibleAttribute(false)]
+	[System.Runtime.InteropServices.ComEventInterfaceAttribute(typeof(_IWaveExCtrlEvents), typeof(_IWaveExCtrlEvents_EventProvider))]
+	public interface _IWaveExCtrlEvents_Event
+	{
+		event _IWaveExCtrlEvents_OnPlayDoneEventHandler OnPlayDone;
+		event _IWaveExCtrlEvents_OnRecordDoneEventHandler OnRecordDone;
+		event _IWaveExCtrlEvents_OnWaveInDataReadyEventHandler OnWaveInDataReady;
+		event _IWaveExCtrlEvents_OnWaveOutRequestDataEventHandler OnWaveOutRequestData;
+		event _IWaveExCtrlEvents_OnDebugEventHandler OnDebug;
+		event _IWaveExCtrlEvents_OnRecordTimeOutEventHandler OnRecordTimeOut;
+		event _IWaveExCtrlEvents_OnConvertProgressEventHandler OnConvertProgress;
+		event _IWaveExCtrlEvents_OnPositionChangeEventHandler OnPositionChange;
+	}
 
 }

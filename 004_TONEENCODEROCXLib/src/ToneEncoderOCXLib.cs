@@ -192,6 +192,7 @@ namespace TONEENCODEROCXLib
     }
 
     [ComVisible(false)]
+    [ComEventInterface(typeof(_IToneEncoderEvents), typeof(_IToneEncoderEvents_EventProvider))]
     public interface _IToneEncoderEvents_Event
     {
         // Events

@@ -7,7 +7,7 @@ Public Class greetingrecorder
         GreetingRecorded = False
     End Sub
 
-    Private Sub PlayControl_Done(ByVal sender As Object, ByVal e As AxMCI.DmciEvents_DoneEvent)
+    Private Sub PlayControl_Done(ByVal sender As Object, ByVal e As AxMCI.DmciEvents_DoneEvent) Handles PlayControl.Done
         If e.notifyCode = 1 Or e.notifyCode = 4 Then
             PlayControl.Command = "stop"
             PlayControl.Command = "prev"

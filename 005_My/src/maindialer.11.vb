@@ -11,7 +11,6 @@ Partial Public Class maindialer
     Inherits System.Windows.Forms.Form
 
     'TAPI Constants
-    Private Const TAPI3_ALL_TAPI_EVENTS As Integer = &H1FFFF
 
     'ITBasicCallControl object
 
@@ -97,7 +96,34 @@ Partial Public Class maindialer
 
     End Function
 
+    ''' <summary>
+    ''' Publishes the address (0 when invisible) for the presence ID on the directory's update page.
+    ''' Returns "" or the error text; JalsaRelNetworkStatus records whether the directory answered.
+    ''' </summary>
     Public Function UpdateDirectory(ByVal OceanID As String, ByVal OceanP As String, ByVal oceanIP As String) As String
+
+        Dim Profileurl As String = "http://directory.example/asp/directory_update.asp?ID=" & UrlEncode(OceanID)
+        Profileurl = Profileurl & "&P=" & UrlEncode(OceanP)
+        Profileurl = Profileurl & "&IP=" & oceanIP
+
+        AxInet1.Cancel()
+
+        Dim URL As String = ""
+        Try
+            URL = CStr(AxInet1.OpenURL(Profileurl, 0))
+        Catch
+        End Try
+
+        JalsaRelNetworkStatus = InStr(URL, "<RESPONSE>") > 0
+
+        If InStr(URL, "<RESPONSE>OK</RESPONSE>") > 0 Then
+            Return ""
+        ElseIf InStr(URL, "<RESPONSE>ERROR</RESPONSE>") > 0 Then
+            Return "Your JalsaRel ID and/or Password is incorrect"
+        Else
+            JalsaRelNetworkStatus = False
+            Return "Could not connect to internet, please check connection"
+        End If
 
     End Function
 

@@ -12,7 +12,6 @@ Partial Public Class maindialer
 #End Region
 
 #Region "Tapi RTD"
-    Private Const TAPI3_ALL_TAPI_EVENTS As Integer = 131071
 
 #End Region
 

@@ -34,7 +34,7 @@ Partial Public Class maindialer
     Dim ProfileLine(6) As String
     Dim ProfileRegisterAction As String = ""
 #Region "Time"
-    Dim AnswerMachineCountDown(6) As Long
+    Friend AnswerMachineCountDown(6) As Long
     Dim LineMuted(6) As Boolean
     Dim CurrentMessageTime(6) As Long
     Dim AnswerMachineStatus(6) As Long

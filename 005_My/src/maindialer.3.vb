@@ -1681,7 +1681,7 @@ Partial Public Class maindialer
         'PhoneBookDataView
         '
         Me.PhoneBookDataView.Sort = "Name"
-        Me.PhoneBookDataView.Table = Me.PhonebookDataSet.Entries
+        Me.PhoneBookDataView.Table = Me.PhonebookDataSet.Phonebook
         '
         'PhonebookDataSet
         '

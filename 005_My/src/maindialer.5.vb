@@ -87,10 +87,10 @@ Partial Public Class maindialer
         Dim ringtonePlay As String
         ringtonePlay = GetSetting("JalsaRelVOIP", "ringtonesettings", "ringtonesound", Application.StartupPath & "\voice\ringin.mp3")
 
-        For i = 0 To PhonebookDataSet.currentPhonebook.Count - 1
+        For i = 0 To PhonebookDataSet.Phonebook.Count - 1
             CallerIDFull = ""
-            If Not IsDBNull(PhonebookDataSet.currentPhonebook(i).Item("PhoneNumber")) Then
-                CallerIDFull = PhonebookDataSet.currentPhonebook(i).Item("PhoneNumber")
+            If Not IsDBNull(PhonebookDataSet.Phonebook(i).Item("PhoneNumber")) Then
+                CallerIDFull = PhonebookDataSet.Phonebook(i).Item("PhoneNumber")
             End If
             If CallerIDFull <> "" Then
                 CallerIDFull = CreateFullNumber(CallerIDFull)
@@ -102,10 +102,10 @@ Partial Public Class maindialer
                     ' requires it to be strictly longer.
                     If e.RemoteUserName = Mid(CallerIDFull, (1 + CallerIDFull.Length - e.RemoteUserName.Length)) Then
                         Dim myringtone As String
-                        If PhonebookDataSet.currentPhonebook(i).Item("ringtone") Is Nothing = False Then
-                            myringtone = CStr(PhonebookDataSet.currentPhonebook(i).Item("ringtone"))
+                        If PhonebookDataSet.Phonebook(i).Item("ringtone") Is Nothing = False Then
+                            myringtone = CStr(PhonebookDataSet.Phonebook(i).Item("ringtone"))
                             If VB.Len(Trim(myringtone)) > 0 Then
-                                ringtonePlay = PhonebookDataSet.currentPhonebook(i).Item("ringtone")
+                                ringtonePlay = PhonebookDataSet.Phonebook(i).Item("ringtone")
                                 Exit For
                             End If
                         End If

@@ -243,21 +243,7 @@ Partial Public Class maindialer
         If CDbl(GetSetting("JalsaRelVOIP", "volume", "mic", "10")) < 100 Then
             MicSlider.Value = CInt(GetSetting("JalsaRelVOIP", "volume", "mic", "10"))
         End If
-        ' Slider 0 and 99 are fixed because Log(0) has no value and log base 100 of 99 is not 1.
-        ' Otherwise, values below 60 are halved into a Long first. Example: 50 becomes 25, and
-        ' 65535 - log100(25) * 65535 is about 19728.
-        If MicSlider.Value = 0 Then
-            Label10.Text = "65535"
-        ElseIf MicSlider.Value = 99 Then
-            Label10.Text = "0"
-        Else
-            Dim volume As Long = MicSlider.Value
-            If volume < 60 Then ' we take a linear set of values but we want an exponenital set of
-                volume = volume / 2
-            End If
-
-            Label10.Text = CStr(65535 - (Math.Log(volume) / Math.Log(100)) * 65535)
-        End If
+        Label10.Text = MicLevel(MicSlider.Value)
         VolumeSlider.Value = CInt(GetSetting("JalsaRelVOIP", "volume", "speaker", "20000"))
         ' CShort limits these volumes to 32767; larger values throw.
         ipClient.SetSoundVolumeAll(CShort(GetSetting("JalsaRelVOIP", "answermachine", "answerplayvolume", "100")))

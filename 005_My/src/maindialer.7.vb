@@ -83,23 +83,7 @@ Partial Public Class maindialer
 			' An edit is done as delete plus add. The PhoneBookID is recomputed from the table's
 			' row count rather than carried over from the old row.
 			PhoneBookDataView.Delete(ph)
-			Dim newrow As Phonebook.PhonebookRow
-			newrow = CType(PhonebookDataSet.Phonebook.NewRow, Phonebook.PhonebookRow)
-
-			newrow.Name = editPhoneEntryForm.txtName.Text
-			newrow.PhoneNumber = editPhoneEntryForm.txtPhoneNumber.Text
-			newrow.PhoneBookID = CInt(PhonebookDataSet.Phonebook.Count + 1)
-			newrow.Favourite = CInt(editPhoneEntryForm.chkFavourite.CheckState)
-			newrow.RingTone = editPhoneEntryForm.txtRingtone.Text
-			newrow.Extras1 = editPhoneEntryForm.txtMobile.Text
-			newrow.Extras2 = editPhoneEntryForm.txtJalsaRelID.Text
-			newrow.EndEdit()
-			PhonebookDataSet.Phonebook.AddPhonebookRow(newrow)
-			' AcceptChanges commits the delete and the add before the XML is written, so the file
-			' holds only current rows.
-			PhonebookDataSet.Phonebook.AcceptChanges()
-			PhonebookDataSet.WriteXml(Application.StartupPath & "\data\phonebook.dat")
-			UpdatePhoneList()
+			AddPhoneEntry(editPhoneEntryForm)
 
 		End If
 
@@ -676,7 +660,7 @@ Partial Public Class maindialer
 
 	End Sub
 
-	Private Sub Label1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove
+	Private Sub Label1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove, Panel2.MouseMove, PhonebookPanel.MouseMove, Label5.MouseMove, Label4.MouseMove, Label12.MouseMove
 
 		cBlnDragging = True
 
