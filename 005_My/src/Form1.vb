@@ -42,9 +42,7 @@ Public Class Form1
     Private Function SavedAccounts() As String
         Dim Saved As String = GetSetting("JalsaRelVOIP", "account", "nrofaccounts", "-1") & vbLf & GetSetting("JalsaRelVOIP", "account", "stun", "")
         For i As Integer = 0 To CInt(GetSetting("JalsaRelVOIP", "account", "nrofaccounts", "-1"))
-            For Each Key As String In AccountKeys
-                Saved = Saved & vbLf & GetSetting("JalsaRelVOIP", "account" & i, Key, "")
-            Next
+            Saved = Saved & vbLf & String.Join(vbLf, NewAccount("account" & i).Values)
         Next
         Return Saved
     End Function

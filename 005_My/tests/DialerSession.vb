@@ -7,11 +7,13 @@ Imports Microsoft.Win32
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the program's dialer as My.Application runs it, on a UI thread of its own: its Load, which
-''' passes through the trial check, then BootProgramTimer. Every session starts from empty settings
-''' and folders (the test run's HOME keeps Mono's registry apart from a user's). A watcher on the UI
-''' thread answers the dialogs as a user would: the trial notice with its Continue button, message
-''' boxes with the answers a test queues (else OK), and the forms a test hands an action for.
+''' Runs the program's dialer as My.Application runs it: its Load, which passes through the trial
+''' check, then BootProgramTimer. All sessions share one UI thread, since Mono posts every
+''' WindowsFormsSynchronizationContext's work to the thread that first made one. Every session
+''' starts from empty settings and folders (the test run's HOME keeps Mono's registry apart from a
+''' user's). A watcher on the UI thread answers the dialogs as a user would: the trial notice with
+''' its Continue button, message boxes with the answers a test queues (else OK), and the forms a
+''' test hands an action for.
 ''' </summary>
 Public NotInheritable Class DialerSession
     Implements IDisposable
@@ -29,7 +31,8 @@ Public NotInheritable Class DialerSession
     Public ReadOnly MessageBoxAnswers As New Queue(Of DialogResult)
     Private ReadOnly FormActions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private ReadOnly Handled As New HashSet(Of Form)
-    Private ReadOnly UiThread As Thread
+    Private Watcher As Windows.Forms.Timer
+    Private Shared UiHost As Control
 
     ''' <summary>
     ''' Starts the dialer; saveSettings runs first, to save what the test's start needs.
@@ -44,24 +47,29 @@ Public NotInheritable Class DialerSession
         If saveSettings IsNot Nothing Then saveSettings()
         Environment.SetEnvironmentVariable("SIP_STANDIN_PORT", CStr(SipPort))
         Environment.SetEnvironmentVariable("TAPI_STANDIN_PORT", CStr(TapiPort))
-        UiThread = New Thread(AddressOf Run)
-        UiThread.SetApartmentState(ApartmentState.STA)
-        UiThread.IsBackground = True
-        UiThread.Start()
-        Dim started As DateTime = Now
-        Do Until Dialer IsNot Nothing AndAlso Dialer.IsHandleCreated
-            If (Now - started).TotalSeconds > 30 Then Throw New TimeoutException("the dialer did not start")
-            Thread.Sleep(50)
-        Loop
-        WaitUntil(Function() Dialer.ipClient IsNot Nothing)
+        If UiHost Is Nothing Then StartUiThread()
+        UiHost.BeginInvoke(New MethodInvoker(Sub()
+                                                 Watcher = New Windows.Forms.Timer With {.Interval = 100}
+                                                 AddHandler Watcher.Tick, AddressOf Watch
+                                                 Watcher.Start()
+                                                 Dialer = New maindialer
+                                                 Dialer.Show()
+                                             End Sub))
+        WaitUntil(Function() Dialer IsNot Nothing AndAlso Dialer.ipClient IsNot Nothing, 30)
     End Sub
 
-    Private Sub Run()
-        Dim watcher As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler watcher.Tick, AddressOf Watch
-        watcher.Start()
-        Dialer = New maindialer
-        Application.Run(Dialer)
+    Private Shared Sub StartUiThread()
+        Dim ready As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 UiHost = New Control
+                                 UiHost.CreateControl()
+                                 ready.Set()
+                                 Application.Run()
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        ready.WaitOne()
     End Sub
 
     Private Sub Watch(ByVal sender As Object, ByVal e As EventArgs)
@@ -71,7 +79,7 @@ Public NotInheritable Class DialerSession
                 Handled.Add(open)
                 TrialNoticeShown = True
                 Dim notice As frmDemo = CType(open, frmDemo)
-                open.BeginInvoke(New MethodInvoker(AddressOf notice.btnContinue.PerformClick))
+                open.BeginInvoke(New MethodInvoker(Sub() Click(notice.btnContinue)))
             ElseIf open.GetType().Name = "MessageBoxForm" Then
                 Handled.Add(open)
                 MessageBoxTexts.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
@@ -82,7 +90,14 @@ Public NotInheritable Class DialerSession
                 FormActions.Remove(waiting)
                 Handled.Add(open)
                 Dim act As Action(Of Form) = waiting.Value
-                open.BeginInvoke(New MethodInvoker(Sub() act(open)))
+                open.BeginInvoke(New MethodInvoker(Sub()
+                                                       Try
+                                                           act(open)
+                                                       Catch ex As Exception
+                                                           Console.WriteLine(ex)
+                                                           open.Close()
+                                                       End Try
+                                                   End Sub))
             End If
         Next
     End Sub
@@ -95,9 +110,13 @@ Public NotInheritable Class DialerSession
     End Sub
 
     Public Sub Ui(ByVal action As Action)
-        Dim result As IAsyncResult = Dialer.BeginInvoke(action)
+        If Not UiHost.InvokeRequired Then
+            action()
+            Exit Sub
+        End If
+        Dim result As IAsyncResult = UiHost.BeginInvoke(action)
         If Not result.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("the UI thread did not finish")
-        Dialer.EndInvoke(result)
+        UiHost.EndInvoke(result)
     End Sub
 
     Public Function Ui(Of T)(ByVal query As Func(Of T)) As T
@@ -109,7 +128,10 @@ Public NotInheritable Class DialerSession
     Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
         Dim started As DateTime = Now
         Do Until Ui(condition)
-            If (Now - started).TotalSeconds > seconds Then Throw New TimeoutException("waited in vain")
+            If (Now - started).TotalSeconds > seconds Then
+                Throw New TimeoutException("waited in vain: " & Ui(Function() If(Dialer Is Nothing, "", Dialer.RegisterBox.Text & "; " & Dialer.StatusBox.Text) & "; forms " &
+                    String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name)) & "; message boxes " & String.Join(" / ", MessageBoxTexts)))
+            End If
             Thread.Sleep(50)
         Loop
     End Sub
@@ -124,6 +146,13 @@ Public NotInheritable Class DialerSession
                Raise(control, "OnClick", args)
                Raise(control, "OnMouseUp", args)
            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a button of a dialog, as the user's click raises it.
+    ''' </summary>
+    Public Shared Sub Click(ByVal button As Control)
+        Raise(button, "OnClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -143,6 +172,10 @@ Public NotInheritable Class DialerSession
     Public Function DialerField(ByVal name As String) As Object
         Return Ui(Function() GetType(maindialer).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialer))
     End Function
+
+    Public Sub SetDialerField(ByVal name As String, ByVal value As Object)
+        Ui(Sub() GetType(maindialer).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Dialer, value))
+    End Sub
 
     ''' <summary>
     ''' What the SIP stand-in recorded (TRACE=1 in data\svvoip.ini turns it on).
@@ -196,9 +229,12 @@ Public NotInheritable Class DialerSession
                Dialer.RegisterTimeOutTimer.Enabled = False
                If Dialer.ipClient IsNot Nothing Then Dialer.ipClient.Dispose()
                Dialer.StatusIcon.Visible = False
-               Dialer.Close()
+               Watcher.Dispose()
+               For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                   open.Close()
+               Next
+               Dialer.Dispose()
            End Sub)
-        UiThread.Join(10000)
     End Sub
 
 End Class
