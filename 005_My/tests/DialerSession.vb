@@ -95,7 +95,7 @@ Public NotInheritable Class DialerSession
                                                            act(open)
                                                        Catch ex As Exception
                                                            Console.WriteLine(ex)
-                                                           open.Close()
+                                                           open.Dispose()
                                                        End Try
                                                    End Sub))
             End If
@@ -146,6 +146,20 @@ Public NotInheritable Class DialerSession
                Raise(control, "OnClick", args)
                Raise(control, "OnMouseUp", args)
            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Keys typed into the number box: each raises KeyPress, and goes into the box unless the
+    ''' handler refused it; Enter is vbCr.
+    ''' </summary>
+    Public Sub Type(ByVal keys As String)
+        For Each key As Char In keys
+            Ui(Sub()
+                   Dim args As New KeyPressEventArgs(key)
+                   Raise(Dialer.NumberToDial, "OnKeyPress", args)
+                   If Not args.Handled And key <> vbCr Then Dialer.NumberToDial.SelectedText = key
+               End Sub)
+        Next
     End Sub
 
     ''' <summary>
@@ -231,7 +245,7 @@ Public NotInheritable Class DialerSession
                Dialer.StatusIcon.Visible = False
                Watcher.Dispose()
                For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                   open.Close()
+                   open.Dispose()
                Next
                Dialer.Dispose()
            End Sub)
