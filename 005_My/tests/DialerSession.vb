@@ -40,9 +40,11 @@ Public NotInheritable Class DialerSession
     Public Sub New(Optional ByVal saveSettings As Action = Nothing)
         Registry.CurrentUser.DeleteSubKeyTree("Software\VB and VBA Program Settings\JalsaRelVOIP", False)
         For Each name As String In {"data", "messages", "rec_conv"}
-            If Directory.Exists(Path.Combine(Folder, name)) Then Directory.Delete(Path.Combine(Folder, name), True)
+            Directory.CreateDirectory(Path.Combine(Folder, name))
+            For Each file As String In Directory.GetFiles(Path.Combine(Folder, name))
+                IO.File.Delete(file)
+            Next
         Next
-        Directory.CreateDirectory(Path.Combine(Folder, "data"))
         File.Delete(Path.Combine(Folder, "todial.txt"))
         If saveSettings IsNot Nothing Then saveSettings()
         Environment.SetEnvironmentVariable("SIP_STANDIN_PORT", CStr(SipPort))

@@ -77,7 +77,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub AFailedRegistrationIsRetried()
-        Using session As New DialerSession(Sub()
+        Using directory As New DirectoryStandIn(), session As New DialerSession(Sub()
                                                DialerSession.SaveAccount(0, "Nowhere", registrar:="")
                                                DialerSession.WriteIni("TRACE=1")
                                            End Sub)
