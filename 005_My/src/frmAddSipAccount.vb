@@ -15,7 +15,7 @@ Public Class frmAddSipAccount
     Private Sub btnCancel_Click _
         (ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles btnCancel.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnOK_Click _
@@ -32,8 +32,8 @@ Public Class frmAddSipAccount
         WhatAccount = "already"
 
         Cancel = False
-        ' Hidden, not closed, so the caller can still read Cancel and WhatAccount.
-        Me.Hide()
+        ' A dialog that is closed is not disposed, so the caller can still read Cancel and WhatAccount.
+        Me.Close()
     End Sub
 
     Private Sub cboProvider_SelectedIndexChanged _

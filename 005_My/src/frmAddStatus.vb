@@ -74,13 +74,13 @@ Public Class frmAddStatus
 		Next LoopCount
 		
 		cancel = False
-		Me.Hide()
+		Me.Close()
 		
 	End Sub
 	
 	Private Sub btnCancel_Click _
 	(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 	Handles btnCancel.Click
-		Me.Hide()
+		Me.Close()
 	End Sub
 End Class

@@ -291,12 +291,12 @@ Public Class frmJalsaRelAccount
         SaveSetting("JalsaRelVOIP", "JalsaRelProfile", "profileaboutme", ProfileAboutME.Text)
         SaveSetting("JalsaRelVOIP", "JalsaRelProfile", "profiledisplay", CStr(CInt(ProfileDisplay.CheckState)))
         Cancel = False
-        Me.Hide()
+        Me.Close()
 
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.Close()
 
     End Sub
 

@@ -35,11 +35,11 @@ Public Class frmJalsaRelP2PSetup
             SaveSetting("JalsaRelVOIP", "JalsaRelProfile", "hasfixedip", "1")
             SaveSetting("JalsaRelVOIP", "JalsaRelProfile", "fixedipaddress", FixedIPAddress.Text)
         End If
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub FixedIPAddress_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FixedIPAddress.TextChanged

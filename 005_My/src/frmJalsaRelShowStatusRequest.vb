@@ -16,16 +16,16 @@ Public Class frmJalsaRelShowStatusRequest
 
     Private Sub Agree2Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Agree2Button.Click
         WhatOption = "agreeadd"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub AgreeButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AgreeButton.Click
         WhatOption = "agree"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub DenyButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DenyButton.Click
         WhatOption = "deny"
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

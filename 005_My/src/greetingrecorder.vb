@@ -28,7 +28,7 @@ Public Class greetingrecorder
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         PlayControl.Command = "stop"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -51,7 +51,7 @@ Public Class greetingrecorder
             End If
         End If
         Cancel = False
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub PlayButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayButton.Click

@@ -57,7 +57,7 @@ Public NotInheritable Class DialerSession
                                                  Dialer = New maindialer
                                                  Dialer.Show()
                                              End Sub))
-        WaitUntil(Function() Dialer IsNot Nothing AndAlso Dialer.ipClient IsNot Nothing, 30)
+        WaitUntil(Function() Dialer IsNot Nothing AndAlso Dialer.ipClient IsNot Nothing AndAlso Not Dialer.UseWaitCursor, 30)
     End Sub
 
     Private Shared Sub StartUiThread()
@@ -143,6 +143,7 @@ Public NotInheritable Class DialerSession
     ''' </summary>
     Public Sub Press(ByVal control As Control, Optional ByVal button As MouseButtons = MouseButtons.Left)
         Ui(Sub()
+               Clickable(control)
                Dim args As New MouseEventArgs(button, 1, 1, 1, 0)
                Raise(control, "OnMouseDown", args)
                Raise(control, "OnClick", args)
@@ -168,7 +169,15 @@ Public NotInheritable Class DialerSession
     ''' A click on a button of a dialog, as the user's click raises it.
     ''' </summary>
     Public Shared Sub Click(ByVal button As Control)
+        Clickable(button)
         Raise(button, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' A user can click only what shows and is enabled, its form included.
+    ''' </summary>
+    Private Shared Sub Clickable(ByVal control As Control)
+        If Not (control.Visible And control.Enabled) Then Throw New InvalidOperationException(control.Name & " can't be clicked: hidden or disabled")
     End Sub
 
     ''' <summary>

@@ -45,6 +45,7 @@ Public Class PresenceTests
     <Fact>
     Public Sub OwnStatusesAreAddedAndRemovedKeepingTheirKeysNumbered()
         Using directory As New DirectoryStandIn(), session As New DialerSession(AddressOf SavePresence)
+            session.Press(session.Dialer.btnPhoneBook)
             For Each status As String In {"In a meeting", "At lunch"}
                 Dim text As String = status
                 session.WhenShown(Of frmAddStatus)(Sub(add)

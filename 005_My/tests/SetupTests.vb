@@ -40,21 +40,20 @@ Public Class SetupTests
                                                DialerSession.SaveAccount(0, "Work")
                                                DialerSession.SaveAccount(1, "Home")
                                            End Sub)
-            Dim unchanged As Boolean = session.Ui(Function()
-                                                      Dim setup As New Form1
-                                                      setup.LoadSettings()
-                                                      DialerSession.Click(setup.btnOK)
-                                                      Return setup.ProfileHasChanged
-                                                  End Function)
-            Dim removed As Boolean = session.Ui(Function()
-                                                    Dim setup As New Form1
-                                                    setup.LoadSettings()
-                                                    Assert.Equal({"Work", "Home"}, setup.lstAccounts.Items.Cast(Of String)().ToArray())
-                                                    Assert.Equal("sip.example", setup.txtRegistrar.Text)
-                                                    DialerSession.Click(setup.btnRemoveAccount)
-                                                    DialerSession.Click(setup.btnOK)
-                                                    Return setup.ProfileHasChanged
-                                                End Function)
+            Dim unchanged, removed As Boolean
+            session.WhenShown(Of Form1)(Sub(setup)
+                                            DialerSession.Click(setup.btnOK)
+                                            unchanged = setup.ProfileHasChanged
+                                        End Sub)
+            session.Press(session.Dialer.btnSetup)
+            session.WhenShown(Of Form1)(Sub(setup)
+                                            Assert.Equal({"Work", "Home"}, setup.lstAccounts.Items.Cast(Of String)().ToArray())
+                                            Assert.Equal("sip.example", setup.txtRegistrar.Text)
+                                            DialerSession.Click(setup.btnRemoveAccount)
+                                            DialerSession.Click(setup.btnOK)
+                                            removed = setup.ProfileHasChanged
+                                        End Sub)
+            session.Press(session.Dialer.btnSetup)
 
             Assert.False(unchanged)
             Assert.True(removed)
