@@ -211,8 +211,8 @@ Namespace TAPI3Lib
         ''' </summary>
         Public Function RegisterCallNotifications(ByVal address As ITAddress, ByVal monitor As Boolean, ByVal owner As Boolean, ByVal mediaTypes As Integer, ByVal callbackInstance As Integer) As Integer Implements ITTAPI2.RegisterCallNotifications
             If Listener Is Nothing Then
-                Dim port As Integer = 1720
-                Integer.TryParse(Environment.GetEnvironmentVariable("TAPI_STANDIN_PORT"), port)
+                Dim port As Integer
+                If Not Integer.TryParse(Environment.GetEnvironmentVariable("TAPI_STANDIN_PORT"), port) Then port = 1720
                 Listener = New TcpListener(IPAddress.Loopback, port)
                 Listener.Start()
                 Dim acceptor As New Thread(AddressOf Accept)

@@ -191,8 +191,8 @@ Namespace WOSI.NET.inTELIPhone
             For i As Integer = 0 To lineCount
                 Lines(i) = New LineState()
             Next
-            Dim port As Integer = 5060
-            Integer.TryParse(Environment.GetEnvironmentVariable("SIP_STANDIN_PORT"), port)
+            Dim port As Integer
+            If Not Integer.TryParse(Environment.GetEnvironmentVariable("SIP_STANDIN_PORT"), port) Then port = 5060
             Listener = New UdpClient(New IPEndPoint(IPAddress.Loopback, port))
             Dim receiver As New Thread(AddressOf Receive)
             receiver.IsBackground = True
