@@ -35,6 +35,30 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub AGreetingRecordedInSetupIsSavedAsTheAccountsGreeting()
+        Dim greeting As String = Path.Combine(DialerSession.Folder, "data", "greeting.wav")
+        Using session As New DialerSession(Sub()
+                                               DialerSession.SaveAccount(0, "Work")
+                                               SaveSetting("JalsaRelVOIP", "account0", "answergreeting", greeting)
+                                           End Sub)
+            session.WhenShown(Of Form1)(
+                Sub(setup)
+                    session.WhenShown(Of greetingrecorder)(
+                        Sub(recorder)
+                            DialerSession.Click(recorder.RecordButton)
+                            Thread.Sleep(1000)
+                            DialerSession.Click(recorder.btnOK)
+                        End Sub)
+                    DialerSession.Click(setup.btnGreeting)
+                    DialerSession.Click(setup.btnOK)
+                End Sub)
+            session.Press(session.Dialer.btnSetup)
+            Assert.InRange(New FileInfo(greeting).Length, 16000, 40000)
+            Assert.Equal(greeting, GetSetting("JalsaRelVOIP", "account0", "answergreeting"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SetupLoadsTheSavedAccountsAndTellsWhetherOneChanged()
         Using session As New DialerSession(Sub()
                                                DialerSession.SaveAccount(0, "Work")
