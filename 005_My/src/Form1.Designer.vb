@@ -152,7 +152,7 @@ Partial Class Form1
         Place(Me.AccountBox, Me.txtRegistrar, 110, 160, 176, "registrar")
         Me.chkEnabled.Text = "Enabled"
         Place(Me.AccountBox, Me.chkEnabled, 110, 186, 80, "enabled")
-        Me.chkDefault.Text = "Default for calls"
+        Me.chkDefault.Text = "Default"
         Place(Me.AccountBox, Me.chkDefault, 190, 186, 100, "default")
         AddCaption(Me.AccountBox, "Answer greeting", 6, 214)
         Place(Me.AccountBox, Me.txtAnswerGreeting, 110, 214, 176, "answergreeting")
