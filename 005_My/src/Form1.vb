@@ -27,12 +27,15 @@ Public Class Form1
     Private Function NewAccount(ByVal section As String) As Dictionary(Of String, String)
         Dim Account As New Dictionary(Of String, String)
         For Each Key As String In AccountKeys
-            Account(Key) = GetSetting("JalsaRelVOIP", section, Key, "")
+            Dim KeyDefault As String = ""
+            Select Case Key
+                Case "accountname" : KeyDefault = "Default Account"
+                Case "enabled" : KeyDefault = "1"
+                Case "default" : KeyDefault = "0"
+                Case "answergreeting" : KeyDefault = Application.StartupPath & "\voice\greetsa.wav"
+            End Select
+            Account(Key) = GetSetting("JalsaRelVOIP", section, Key, KeyDefault)
         Next
-        Account("accountname") = GetSetting("JalsaRelVOIP", section, "accountname", "Default Account")
-        Account("enabled") = GetSetting("JalsaRelVOIP", section, "enabled", "1")
-        Account("default") = GetSetting("JalsaRelVOIP", section, "default", "0")
-        Account("answergreeting") = GetSetting("JalsaRelVOIP", section, "answergreeting", Application.StartupPath & "\voice\greetsa.wav")
         Return Account
     End Function
 
@@ -40,8 +43,9 @@ Public Class Form1
     ''' Every saved account key, nrofaccounts and the STUN server, to tell whether OK changed one.
     ''' </summary>
     Private Function SavedAccounts() As String
-        Dim Saved As String = GetSetting("JalsaRelVOIP", "account", "nrofaccounts", "-1") & vbLf & GetSetting("JalsaRelVOIP", "account", "stun", "")
-        For i As Integer = 0 To CInt(GetSetting("JalsaRelVOIP", "account", "nrofaccounts", "-1"))
+        Dim NrOfAccounts As String = GetSetting("JalsaRelVOIP", "account", "nrofaccounts", "-1")
+        Dim Saved As String = NrOfAccounts & vbLf & GetSetting("JalsaRelVOIP", "account", "stun", "")
+        For i As Integer = 0 To CInt(NrOfAccounts)
             Saved = Saved & vbLf & String.Join(vbLf, NewAccount("account" & i).Values)
         Next
         Return Saved
