@@ -108,12 +108,18 @@ Partial Public Class maindialer
                 ' Named as messagesform reads it: "N", the caller, "__" and the time.
                 ipClient.StartRecordingWAV(line, Application.StartupPath & "\messages\N" & logCallerID(line) & Format(Now, "__dd_MMM_yyyy_HH-mm-ss") & ".wav")
                 CurrentMessageTime(line) = 0
-                Dim LeaveMessageTimers() As System.Windows.Forms.Timer = {LeaveMessageTimer1, LeaveMessageTimer2, LeaveMessageTimer3, LeaveMessageTimer4, LeaveMessageTimer5, LeaveMessageTimer6}
-                LeaveMessageTimers(line - 1).Start()
+                LeaveMessageTimer(line).Start()
             Case ANS_PlayingTimeOut
                 ipClient.EndCall(line)
         End Select
     End Sub
+
+    ''' <summary>
+    ''' The timer that counts the seconds of the message being left on the line.
+    ''' </summary>
+    Private Function LeaveMessageTimer(ByVal line As Integer) As System.Windows.Forms.Timer
+        Return New System.Windows.Forms.Timer() {LeaveMessageTimer1, LeaveMessageTimer2, LeaveMessageTimer3, LeaveMessageTimer4, LeaveMessageTimer5, LeaveMessageTimer6}(line - 1)
+    End Function
 
 #End Region
 

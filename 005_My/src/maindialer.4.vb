@@ -553,6 +553,7 @@ Partial Public Class maindialer
             popupIncomingCall(e.LineNumber).Dispose()
         End If
         AnswerMachineStatus(e.LineNumber) = 0
+        LeaveMessageTimer(e.LineNumber).Stop()
         ipClient.StopRingtoneSound() ' stop sound
         If PSettings.EnableDebug = True Then ToDebug("ipClient_CallEnded - after StopRingtoneSound")
         If ipClient.IsRecording(e.LineNumber) Then ipClient.StopRecording(e.LineNumber)

@@ -685,6 +685,10 @@ Partial Public Class maindialer
                 RegisterTimer.Enabled = True
             End If
         End If
+        ' The options are applied to the client as it now is; the levels as they stand are kept.
+        SaveSetting("JalsaRelVOIP", "volume", "mic", CStr(MicSlider.Value))
+        SaveSetting("JalsaRelVOIP", "volume", "speaker", CStr(VolumeSlider.Value))
+        SetSoundOptions()
 
         TopWindow = Nothing
 

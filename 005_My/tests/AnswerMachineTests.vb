@@ -6,10 +6,10 @@ Imports System.Net.Sockets
 ''' </summary>
 Public Class AnswerMachineTests
 
-    Private Shared Function Registered(ByVal maximumMessageLength As String) As DialerSession
+    Private Shared Function Registered(ByVal maximumMessageLength As String, ByVal secsBeforeAnswer As String) As DialerSession
         Dim session As New DialerSession(Sub()
                                              DialerSession.SaveAccount(0, "Work")
-                                             SaveSetting("JalsaRelVOIP", "answermachine", "secsbeforeanswer", "1")
+                                             SaveSetting("JalsaRelVOIP", "answermachine", "secsbeforeanswer", secsBeforeAnswer)
                                              SaveSetting("JalsaRelVOIP", "answermachine", "maximummessagelength", maximumMessageLength)
                                              DialerSession.WriteIni("TRACE=1")
                                          End Sub)
@@ -22,8 +22,13 @@ Public Class AnswerMachineTests
     End Function
 
     <Fact>
-    Public Sub AnUnansweredCallGetsTheGreetingTheBeepAndLeavesAMessage()
-        Using session As DialerSession = Registered("60"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+    Public Sub AnUnansweredCallGetsTheGreetingTheBeepAndLeavesAMessageAfterTheSecondsSetInSetup()
+        Using session As DialerSession = Registered("60", "30"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            session.WhenShown(Of Form1)(Sub(setup)
+                                            setup.nudSecsBeforeAnswer.Value = 1
+                                            DialerSession.Click(setup.btnOK)
+                                        End Sub)
+            session.Press(session.Dialer.btnSetup)
             session.SendSip(phone, "INVITE", "555", "am1")
             session.WaitUntil(Function() session.Dialer.LineButton1.Text = "Pickup")
             session.WaitUntil(Function() session.Dialer.ipClient.IsRecording(1), 10)
@@ -39,9 +44,7 @@ Public Class AnswerMachineTests
 
     <Fact>
     Public Sub ThePopupSendsTheCallerToTheMachineAtOnceAndPickupTakesTheCallBack()
-        Using session As DialerSession = Registered("60"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-            session.Ui(Sub() SaveSetting("JalsaRelVOIP", "answermachine", "secsbeforeanswer", "30"))
-            session.Ui(Sub() session.Dialer.SecsBeforeAnswer = 30)
+        Using session As DialerSession = Registered("1", "30"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
             session.SendSip(phone, "INVITE", "555", "am2")
             session.WaitUntil(Function() Application.OpenForms.OfType(Of frmIncomingCall)().Any())
             session.Ui(Sub()
@@ -50,19 +53,19 @@ Public Class AnswerMachineTests
                            DialerSession.Raise(popup.RejectButton, "OnMouseDown", args)
                            DialerSession.Raise(popup.RejectButton, "OnMouseUp", args)
                        End Sub)
-            session.WaitUntil(Function() session.Dialer.LineButton1.Text = "Pickup", 5)
+            session.WaitUntil(Function() session.Dialer.ipClient.IsRecording(1), 10)
             session.Press(session.Dialer.LineButton1)
 
-            Assert.False(session.Ui(Function() session.Dialer.ipClient.IsSoundPlaying(1) Or session.Dialer.ipClient.GetMuteInput(1)))
+            Assert.False(session.Ui(Function() session.Dialer.ipClient.IsRecording(1) Or session.Dialer.ipClient.GetMuteInput(1)))
             Thread.Sleep(3000)
-            Assert.DoesNotContain("beep.wav", session.Trace())
+            Assert.DoesNotContain("timeout.wav", session.Trace())
             Assert.True(session.Ui(Function() session.Dialer.ipClient.LineInUse(1)))
         End Using
     End Sub
 
     <Fact>
     Public Sub AMessageEndsAtTheMaximumLengthWithTheTimeOutSound()
-        Using session As DialerSession = Registered("1"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+        Using session As DialerSession = Registered("1", "1"), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
             session.SendSip(phone, "INVITE", "555", "am3")
             session.WaitUntil(Function() session.Dialer.ipClient.IsRecording(1), 10)
             session.WaitUntil(Function() Not session.Dialer.ipClient.LineInUse(1), 10)
