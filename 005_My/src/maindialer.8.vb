@@ -228,9 +228,9 @@ Partial Public Class maindialer
         FullNumber = NumberIn
 
         AccessCode = GetSetting("JalsaRelVOIP", "prefix", "countrycode", "")
-        ' Keeps only the text from the last space of the stored country setting and puts the
-        ' international "00" in front, so "Land 47" becomes "0047".
-        If AccessCode.Length > 0 Then AccessCode = "00" & Trim(Mid(AccessCode, AccessCode.LastIndexOf(" ") + 1))
+        ' Keeps only the text after the last space of the stored country setting, if it has one,
+        ' and puts the international "00" in front, so "Land 47" and "47" become "0047".
+        If AccessCode.Length > 0 Then AccessCode = "00" & Trim(Mid(AccessCode, AccessCode.LastIndexOf(" ") + 2))
 
         ' Registry key names are case-insensitive, so this reads the same "prefix" section as the
         ' line above.

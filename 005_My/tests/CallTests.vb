@@ -42,7 +42,7 @@ Public Class CallTests
             session.Ui(Sub()
                            SaveSetting("JalsaRelVOIP", "speeddial", "number1", "0221234567")
                            SaveSetting("JalsaRelVOIP", "prefix", "enableprefix", "1")
-                           SaveSetting("JalsaRelVOIP", "prefix", "countrycode", "Norway 47")
+                           SaveSetting("JalsaRelVOIP", "prefix", "countrycode", "47")
                            SaveSetting("JalsaRelVOIP", "prefix", "areacode", "022")
                        End Sub)
             session.Press(session.Dialer.SpeedDial1)
