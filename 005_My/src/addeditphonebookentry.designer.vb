@@ -164,7 +164,6 @@ Partial Public Class addeditphonebookentry
         Me.txtJalsaRelID.Name = "txtJalsaRelID"
         Me.txtJalsaRelID.Size = New System.Drawing.Size(211, 20)
         Me.txtJalsaRelID.TabIndex = 3
-        Me.txtJalsaRelID.Visible = False
         '
         'Label1
         '
@@ -173,7 +172,6 @@ Partial Public Class addeditphonebookentry
         Me.Label1.Size = New System.Drawing.Size(85, 16)
         Me.Label1.TabIndex = 116
         Me.Label1.Text = "JalsaRel ID:"
-        Me.Label1.Visible = False
         '
         'addeditphonebookentry
         '

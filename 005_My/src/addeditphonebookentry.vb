@@ -30,7 +30,7 @@ Public Class addeditphonebookentry
 
         If Len(txtJalsaRelID.Tag) > 0 Then
             If Not txtJalsaRelID.Tag = txtJalsaRelID.Text Then
-                strError = dialerwindow.RemoveJalsaRelContact(txtJalsaRelID.Text)
+                strError = dialerwindow.RemoveJalsaRelContact(txtJalsaRelID.Tag)
                 ' Any non-empty error leaves the dialog open without setting DialogResult.
                 If strError.Length > 0 Then
                     MsgBox(strError)

@@ -63,6 +63,7 @@ Partial Public Class maindialer
 
 		If Not IsDBNull(PhoneBookDataView.Item(ph).Item("Extras2")) Then
 			editPhoneEntryForm.txtJalsaRelID.Text = CStr(PhoneBookDataView.Item(ph).Item("Extras2"))
+			editPhoneEntryForm.txtJalsaRelID.Tag = editPhoneEntryForm.txtJalsaRelID.Text
 		End If
 
 		If Not IsDBNull(PhoneBookDataView.Item(ph).Item("Favourite")) Then

@@ -6,7 +6,7 @@ Public Class PhoneBookTests
     ''' <summary>
     ''' The tree of the phone book tab with the given text: each entry with its numbers' tags.
     ''' </summary>
-    Private Shared Function Tree(ByVal session As DialerSession, ByVal tabText As String) As String()
+    Friend Shared Function Tree(ByVal session As DialerSession, ByVal tabText As String) As String()
         Return session.Ui(Function()
                               session.Dialer.PhonebookTabs.SelectedTab = session.Dialer.PhonebookTabs.TabPages.Cast(Of TabPage)().Single(Function(page) page.Text = tabText)
                               Return session.Dialer.PhoneListBox.Nodes.Cast(Of TreeNode)().Select(Function(entry) entry.Text & ":" & String.Join(",", entry.Nodes.Cast(Of TreeNode)().Select(Function(number) number.Tag))).ToArray()

@@ -114,6 +114,46 @@ Public Class PresenceTests
     End Sub
 
     <Fact>
+    Public Sub AnEntrysPresenceIDIsAddedAtTheDirectoryAndEditMovesIt()
+        Using directory As New DirectoryStandIn(), session As New DialerSession(AddressOf SavePresence)
+            directory.Page(Bob)
+            directory.Page("http://directory.example/asp/directory_update.asp?ID=carol1&P=secret2&IP=127.0.0.1")
+            directory.Page("http://directory.example/asp/directory_update.asp?ID=alice1&P=secret1&IP=127.0.0.1")
+            Dim requests As Func(Of String, String) = Function(id) directory.Page("http://phonebook.example/asp/get_messages.asp?ID=" & id & "&P=secret2")
+            Dim shown As Boolean
+            For Each id As String In {"nobody1", "bob123"}
+                Dim typed As String = id
+                session.WhenShown(Of addeditphonebookentry)(
+                    Sub(entry)
+                        shown = entry.txtJalsaRelID.Visible And entry.Label1.Visible
+                        entry.txtName.Text = "Bob"
+                        entry.txtPhoneNumber.Text = "5550101"
+                        entry.txtJalsaRelID.Text = typed
+                        DialerSession.Click(entry.btnOK)
+                        If entry.Visible Then DialerSession.Click(entry.btnCancel)
+                    End Sub)
+                session.Press(session.Dialer.btnAddPhoneEntry)
+                Assert.True(shown)
+                If typed = "nobody1" Then Assert.Equal(0, session.Ui(Function() session.Dialer.PhonebookDataSet.Phonebook.Count))
+            Next
+            Assert.Equal({"This JalsaRel ID does not exist"}, session.MessageBoxTexts)
+            Assert.Contains("<Extras2>bob123</Extras2>", File.ReadAllText(Path.Combine(DialerSession.Folder, "data", "phonebook.dat")))
+            Assert.Contains("<oceanid>alice1</oceanid>", requests("bob123"))
+            Assert.Equal({"Bob:TT5550101,SDbob123"}, PhoneBookTests.Tree(session, "A-C"))
+
+            session.Ui(Sub() session.Dialer.PhoneListBox.SelectedNode = session.Dialer.PhoneListBox.Nodes(0))
+            session.WhenShown(Of addeditphonebookentry)(Sub(entry)
+                                                            entry.txtJalsaRelID.Text = "carol1"
+                                                            DialerSession.Click(entry.btnOK)
+                                                        End Sub)
+            session.Press(session.Dialer.btnEditPhoneEntry)
+            Assert.DoesNotContain("<oceanid>alice1</oceanid>", requests("bob123"))
+            Assert.Contains("<oceanid>alice1</oceanid>", requests("carol1"))
+            Assert.Contains("<Extras2>carol1</Extras2>", File.ReadAllText(Path.Combine(DialerSession.Folder, "data", "phonebook.dat")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub APresenceIDInThePhoneBookIsCalledPeerToPeer()
         Using directory As New DirectoryStandIn(), session As New DialerSession(AddressOf SavePresence)
             Dim peer As New TcpListener(IPAddress.Loopback, 1720)
