@@ -36,7 +36,7 @@ Public Class AnswerMachineTests
             Assert.True(trace.IndexOf("greetsa.wav") < trace.IndexOf("beep.wav") And trace.IndexOf("beep.wav") < trace.IndexOf("StartRecordingWAV"))
 
             session.SendSip(phone, "BYE", "555", "am1")
-            session.WaitUntil(Function() Not session.Dialer.ipClient.LineInUse(1))
+            session.WaitUntil(Function() Not session.Dialer.ipClient.LineInUse(1) And Not session.Dialer.ipClient.IsRecording(1))
             Assert.Matches("^N555__\d\d_\w+_\d{4}_\d\d-\d\d-\d\d\.wav$", Assert.Single(Messages()))
             Assert.True(session.Ui(Function() session.Dialer.MsgFlashTimer.Enabled And Application.OpenForms.OfType(Of frmNewMessage)().Any(Function(notice) notice.Visible)))
         End Using

@@ -140,7 +140,7 @@ Public Class CallTests
             session.WaitUntil(Function() Connected(session, 1))
             Assert.StartsWith("SIP/2.0 200 OK", Text.Encoding.ASCII.GetString(phone.Receive(remote)))
             session.SendSip(phone, "BYE", "555", "call1")
-            session.WaitUntil(Function() Not session.Dialer.ipClient.LineInUse(1))
+            session.WaitUntil(Function() Not session.Dialer.ipClient.LineInUse(1) And session.Dialer.LogList.Items.Count > 0)
 
             Assert.StartsWith("""555"",""", File.ReadAllText(Path.Combine(DialerSession.Folder, "data", "incominglog.csv")))
             Assert.Equal("555", session.Ui(Function() session.Dialer.LogList.Items(0).Text))
