@@ -60,7 +60,7 @@ Partial Public Class maindialer
     ''' nothing if the file cannot be played. SND_SYNC is zero, so it only means SND_ASYNC is
     ''' absent.
     ''' </summary>
-    Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Long) As Long
+    Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
     Const SND_SYNC As Integer = &H0 ' play synchronously (default)
     Const SND_ASYNC As Integer = &H1 ' play asynchronously
     Const SND_NODEFAULT As Integer = &H2 ' don't use default sound

@@ -62,7 +62,7 @@ Public Class frmAddStatus
 		
 		Dim LoopCount As Integer
 		
-		For LoopCount = 1 To dialerwindow.StatusDisplay.Items.Count
+		For LoopCount = 0 To dialerwindow.StatusDisplay.Items.Count - 1
 			Try
 				' Compared without case, so "Busy" matches "busy".
 				If LCase(dialerwindow.StatusDisplay.Items.Item(LoopCount)) = LCase(NewStatusBox.Text) Then

@@ -414,7 +414,7 @@ Public Class frmJalsaRelAccount
 
             For Each objAdapter In colAdapters
                 If InStr(1, objAdapter.Description, Adapter) > 0 Then
-                    IPAddress = Join(objAdapter.IPAddress)
+                    IPAddress = objAdapter.IPAddress(0)
                     Exit For
                 End If
             Next

@@ -38,16 +38,20 @@ Public Class greetingrecorder
             PlayControl.Command = "save"
             If System.IO.File.Exists(txtAnswerMachineFile.Text) Then
                 Try
-                    ' File.Copy does not overwrite, so the old greeting is deleted first. On
+                    ' The copy overwrites the old greeting, so a failed copy leaves it in place. On
                     ' failure the dialog stays open and Cancel stays True.
-                    System.IO.File.Delete(txtAnswerMachineFile.Text)
-                    System.IO.File.Copy(Application.StartupPath & "\voice\temp.wav", txtAnswerMachineFile.Text)
+                    System.IO.File.Copy(Application.StartupPath & "\voice\temp.wav", txtAnswerMachineFile.Text, True)
                 Catch ex As Exception
                     MsgBox("The new recording could not be saved, please make sure it is not in use")
                     Exit Sub
                 End Try
             Else
-                System.IO.File.Copy(Application.StartupPath & "\voice\temp.wav", txtAnswerMachineFile.Text)
+                Try
+                    System.IO.File.Copy(Application.StartupPath & "\voice\temp.wav", txtAnswerMachineFile.Text)
+                Catch ex As Exception
+                    MsgBox("The new recording could not be saved, please make sure it is not in use")
+                    Exit Sub
+                End Try
             End If
         End If
         Cancel = False

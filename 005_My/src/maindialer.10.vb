@@ -137,7 +137,7 @@ Partial Public Class maindialer
                         If IncomingLabel4.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel5.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel6.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         ' Transfer legs are added with first argument 2, where the conference
                         ' button uses 1. The tag is set here because the mute pass after the
@@ -171,7 +171,7 @@ Partial Public Class maindialer
                         If IncomingLabel4.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel5.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel6.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         IncomingLabel2.Tag = "trans"
 
@@ -199,7 +199,7 @@ Partial Public Class maindialer
                         If IncomingLabel4.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel5.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel6.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         IncomingLabel3.Tag = "trans"
 
@@ -227,7 +227,7 @@ Partial Public Class maindialer
                         If IncomingLabel3.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel5.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel6.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         IncomingLabel4.Tag = "trans"
 
@@ -256,7 +256,7 @@ Partial Public Class maindialer
                         If IncomingLabel3.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel4.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel6.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         IncomingLabel5.Tag = "trans"
 
@@ -285,7 +285,7 @@ Partial Public Class maindialer
                         If IncomingLabel3.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel4.Tag = "trans" Then sTrans = sTrans + 1
                         If IncomingLabel5.Tag = "trans" Then sTrans = sTrans + 1
-                        If sTrans > 1 Then Exit Sub
+                        If sTrans > 0 Then Exit Sub
 
                         IncomingLabel6.Tag = "trans"
 

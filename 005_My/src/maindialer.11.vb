@@ -82,10 +82,9 @@ Partial Public Class maindialer
                 adapters = GetObject("winmgmts:").execquery("SELECT * FROM Win32_NetworkAdapterConfiguration where IPEnabled=True")
                 For Each adapter In adapters
                     If InStr(1, adapter.Description, connectionType) > 0 Then
-                        ' Join separates with a space by default, so an adapter with several
-                        ' addresses yields them space-separated. If no description matches, the
-                        ' function returns "".
-                        ipAddress = Join(adapter.IPAddress)
+                        ' An adapter can hold several addresses; the first is published. If no
+                        ' description matches, the function returns "".
+                        ipAddress = adapter.IPAddress(0)
                         Exit For
                     End If
                 Next
@@ -263,6 +262,7 @@ Partial Public Class maindialer
             TP_gobjOrigAddress = objAddressCollection.Item(lIndex)
         Else
             MsgBox("You have no H323 Serviceprovider Installed - You cannot make a peer 2 peer call")
+            Exit Sub
         End If
 
 

@@ -35,7 +35,7 @@ Partial Public Class maindialer
         Dim sPassword As String = UrlEncode(GetSetting("JalsaRelVOIP", "JalsaRelProfile", "profilepassword", ""))
         If sPassword Is Nothing Then sPassword = ""
 
-        strURLToCall = "http://phonebook.example/asp/directory_query.asp?IDq=" & JalsaRelID
+        strURLToCall = "http://phonebook.example/asp/directory_query.asp?IDq=" & UrlEncode(JalsaRelID)
         strURLToCall = strURLToCall & "&P=" & sPassword
         strURLToCall = strURLToCall & "&Id=" & sID
 
@@ -273,7 +273,7 @@ Partial Public Class maindialer
                     session = LCase(Mid(value, InStr(1, value, "<session>", CompareMethod.Text) + Len("<session>"), InStr(1, value, "</session>", CompareMethod.Text) - Len("<session>") - InStr(1, value, "<session>", CompareMethod.Text)))
                     timestamp = LCase(Mid(value, InStr(1, value, "<timestamp>", CompareMethod.Text) + Len("<timestamp>"), InStr(1, value, "</timestamp>", CompareMethod.Text) - Len("<timestamp>") - InStr(1, value, "<timestamp>", CompareMethod.Text)))
 
-                    message = LCase(Mid(value, InStr(1, value, "<message>", CompareMethod.Text) + Len("<message>"), InStr(1, value, "</message>", CompareMethod.Text) - Len("<message>") - InStr(1, value, "<message>", CompareMethod.Text)))
+                    message = Mid(value, InStr(1, value, "<message>", CompareMethod.Text) + Len("<message>"), InStr(1, value, "</message>", CompareMethod.Text) - Len("<message>") - InStr(1, value, "<message>", CompareMethod.Text))
 
                     filename = Application.StartupPath & "\messages\" & from & "_" & session & "_" & Replace(CDate(timestamp).ToOADate(), ".", "_") & ".msg"
 
@@ -397,6 +397,7 @@ Partial Public Class maindialer
             TP_gobjOrigAddress = pCollAddresses(lCollIndex)
         Else
             MsgBox("You have no H323 Serviceprovider Installed - You cannot make a peer 2 peer call")
+            Exit Sub
         End If
 
 

@@ -72,7 +72,7 @@ Partial Public Class maindialer
 
         newrow.Name = editPhoneEntryForm.txtName.Text
         newrow.PhoneNumber = editPhoneEntryForm.txtPhoneNumber.Text
-        newrow.PhoneBookID = CInt(PhonebookDataSet.Phonebook.Count + 1)
+        newrow.PhoneBookID = Val(PhonebookDataSet.Phonebook.Compute("Max(PhoneBookID)", "").ToString()) + 1
         newrow.Favourite = CInt(editPhoneEntryForm.chkFavourite.CheckState)
         newrow.RingTone = editPhoneEntryForm.txtRingtone.Text
         newrow.Extras1 = editPhoneEntryForm.txtMobile.Text

@@ -94,15 +94,14 @@ Partial Public Class maindialer
             End If
             If CallerIDFull <> "" Then
                 CallerIDFull = CreateFullNumber(CallerIDFull)
-                If CallerIDFull.Length > e.RemoteUserName.Length Then
+                If CallerIDFull.Length >= e.RemoteUserName.Length Then
                     ' This matches when the caller name equals the tail of the stored full number.
                     ' For example, a full number "4712345678" (10 characters) and a caller
                     ' "12345678" (8) compare from position 1 + 10 - 8 = 3. A stored number of the
-                    ' same length as the caller name never matches, because the length check above
-                    ' requires it to be strictly longer.
+                    ' same length as the caller name is compared whole.
                     If e.RemoteUserName = Mid(CallerIDFull, (1 + CallerIDFull.Length - e.RemoteUserName.Length)) Then
                         Dim myringtone As String
-                        If PhonebookDataSet.Phonebook(i).Item("ringtone") Is Nothing = False Then
+                        If Not IsDBNull(PhonebookDataSet.Phonebook(i).Item("ringtone")) Then
                             myringtone = CStr(PhonebookDataSet.Phonebook(i).Item("ringtone"))
                             If VB.Len(Trim(myringtone)) > 0 Then
                                 ringtonePlay = PhonebookDataSet.Phonebook(i).Item("ringtone")
@@ -144,7 +143,7 @@ Partial Public Class maindialer
         Dim countPopup As Integer = 0
 
         For i = 1 To ipClient.LineCount
-            If Not (popupIncomingCall(i) Is Nothing) Then
+            If Not (popupIncomingCall(i) Is Nothing) AndAlso Not popupIncomingCall(i).IsDisposed Then
                 countPopup = countPopup + 1
             End If
         Next

@@ -81,8 +81,8 @@ Partial Public Class maindialer
 		TopWindow = Nothing
 
 		If editPhoneEntryForm.DialogResult = DialogResult.OK Then
-			' An edit is done as delete plus add. The PhoneBookID is recomputed from the table's
-			' row count rather than carried over from the old row.
+			' An edit is done as delete plus add. The PhoneBookID is one more than the highest one
+			' left, rather than carried over from the old row.
 			PhoneBookDataView.Delete(ph)
 			AddPhoneEntry(editPhoneEntryForm)
 

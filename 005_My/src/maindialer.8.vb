@@ -82,8 +82,7 @@ Partial Public Class maindialer
                             Catch ex As Exception
                             End Try
                         Case "CLEARTIMER"
-                            ClearTimer.Interval = CLng(SettingValue)
-                            If ClearTimer.Interval <= 0 Then ClearTimer.Interval = 1500
+                            If CLng(SettingValue) > 0 Then ClearTimer.Interval = CLng(SettingValue) Else ClearTimer.Interval = 1500
                         Case "INTERDIALDELAY"
                             ' Values under 1 are raised to 1 second. There is no upper bound.
                             PSettings.InterDialDelay = SettingValue
@@ -257,10 +256,9 @@ Partial Public Class maindialer
                         If Mid(FullNumber, 1, 1) = "0" Then FullNumber = Mid(FullNumber, 2)
                         FullNumber = AccessCode & FullNumber
                     Else
-                        ' And evaluates both sides, so CInt always reads the second character. A
-                        ' non-digit there throws, which the caller's Try reports as "Could not
-                        ' Dial Number". A second digit of 0 leaves the number as it is.
-                        If Mid(FullNumber, 1, 1) = "0" And CInt(Mid(FullNumber, 2, 1)) > 0 Then FullNumber = AccessCode & Mid(FullNumber, 2)
+                        ' The second character is read only after a leading "0". A second digit
+                        ' of 0 leaves the number as it is.
+                        If Mid(FullNumber, 1, 1) = "0" AndAlso CInt(Mid(FullNumber, 2, 1)) > 0 Then FullNumber = AccessCode & Mid(FullNumber, 2)
                     End If
                 End If
             End If

@@ -456,8 +456,8 @@ Partial Public Class maindialer
             End Select
             btnDial.Enabled = False
 
-            'check for TAPI line
-            If IncomingLabel1.Text.EndsWith("JalsaRel P2P") Then
+            'check for TAPI line, which is always line 1
+            If CInt(Mid(sender.name, Len(sender.name))) = 1 And IncomingLabel1.Text.EndsWith("JalsaRel P2P") Then
                 ' TapiAnswer handles the peer-to-peer call, and the handler returns right away.
                 ' The speaker volume check at the end is not run on this path.
                 TapiAnswer()

@@ -164,6 +164,12 @@ Public Class CallTests
                        End Sub)
             session.WaitUntil(Function() Connected(session, 2))
             Assert.Equal("current", session.Ui(Function() session.Dialer.LineButton2.Tag))
+
+            session.Press(session.Dialer.btnXfer)
+            Assert.Equal("trans", session.Ui(Function() session.Dialer.IncomingLabel2.Tag))
+            session.Press(session.Dialer.LineButton1)
+            session.Press(session.Dialer.btnXfer)
+            Assert.NotEqual("trans", session.Ui(Function() session.Dialer.IncomingLabel1.Tag))
         End Using
     End Sub
 
@@ -171,6 +177,10 @@ Public Class CallTests
     Public Sub AContactRingsWithItsOwnRingtone()
         Using session As DialerSession = Registered(), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
             session.Ui(Sub()
+                           Dim noRingtone As Phonebook.PhonebookRow = session.Dialer.PhonebookDataSet.Phonebook.NewPhonebookRow()
+                           noRingtone.Name = "Bo"
+                           noRingtone.PhoneNumber = "8555"
+                           session.Dialer.PhonebookDataSet.Phonebook.AddPhonebookRow(noRingtone)
                            Dim contact As Phonebook.PhonebookRow = session.Dialer.PhonebookDataSet.Phonebook.NewPhonebookRow()
                            contact.Name = "Ann"
                            contact.PhoneNumber = "9555"

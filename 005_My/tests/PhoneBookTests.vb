@@ -44,6 +44,10 @@ Public Class PhoneBookTests
                 End Sub)
             session.Press(session.Dialer.btnEditPhoneEntry)
             Assert.Equal({"Ann:TT5550100,TM5550199", "Bobby:TT5550101"}, Tree(session, "A-C"))
+            session.Ui(Sub() session.Dialer.PhoneListBox.SelectedNode = session.Dialer.PhoneListBox.Nodes(0))
+            session.WhenShown(Of addeditphonebookentry)(Sub(entry) DialerSession.Click(entry.btnOK))
+            session.Press(session.Dialer.btnEditPhoneEntry)
+            Assert.Equal(2, session.Ui(Function() session.Dialer.PhonebookDataSet.Phonebook.Cast(Of Phonebook.PhonebookRow)().Select(Function(row) row.PhoneBookID).Distinct().Count()))
 
             session.Ui(Sub() session.Dialer.PhoneListBox.SelectedNode = session.Dialer.PhoneListBox.Nodes(0).Nodes(1))
             session.MessageBoxAnswers.Enqueue(DialogResult.Yes)

@@ -46,11 +46,12 @@ Public Class PresenceTests
     Public Sub OwnStatusesAreAddedAndRemovedKeepingTheirKeysNumbered()
         Using directory As New DirectoryStandIn(), session As New DialerSession(AddressOf SavePresence)
             session.Press(session.Dialer.btnPhoneBook)
-            For Each status As String In {"In a meeting", "At lunch"}
+            For Each status As String In {"In a meeting", "At lunch", "online"}
                 Dim text As String = status
                 session.WhenShown(Of frmAddStatus)(Sub(add)
                                                        add.NewStatusBox.Text = text
                                                        DialerSession.Click(add.btnOK)
+                                                       If add.Visible Then DialerSession.Click(add.btnCancel)
                                                    End Sub)
                 session.Ui(Sub() DialerSession.Click(session.Dialer.AddStatusButton))
             Next
@@ -58,6 +59,7 @@ Public Class PresenceTests
                            session.Dialer.StatusDisplay.SelectedIndex = 3
                            DialerSession.Click(session.Dialer.RemoveStatusButton)
                        End Sub)
+            Assert.Equal({"This status already exists"}, session.MessageBoxTexts)
             Assert.Equal("At lunch", GetSetting("JalsaRelVOIP", "JalsaRelProfile", "status1"))
             Assert.Equal("", GetSetting("JalsaRelVOIP", "JalsaRelProfile", "status2", ""))
             Assert.Equal({"Online", "gone Out", "-Invisible to Everyone-", "At lunch"}, session.Ui(Function() session.Dialer.StatusDisplay.Items.Cast(Of String)().ToArray()))
@@ -68,11 +70,13 @@ Public Class PresenceTests
     Public Sub ContactsStatusRequestsTextMessagesAndNewsComeThroughTheDirectory()
         Using directory As New DirectoryStandIn(), session As New DialerSession(AddressOf SavePresence)
             directory.Page(Bob)
+            Assert.Equal("<RESPONSE>IP=127.0.0.1</RESPONSE>", directory.Page("http://phonebook.example/asp/directory_query.asp?IDq=alice1&P=secret2&Id=bob123"))
             session.Ui(Sub() session.Dialer.StatusDisplay.SelectedIndex = 1)
             Assert.Equal("", session.Ui(Function() session.Dialer.AddJalsaRelContact("bob123")))
             Assert.Contains("<oceanid>alice1</oceanid>", directory.Page("http://phonebook.example/asp/get_messages.asp?ID=bob123&P=secret2"))
             directory.Page("http://phonebook.example/asp/add_contact.asp?ID=bob123&P=secret2&contact=alice1")
-            File.WriteAllLines(Path.Combine(directory.Feed, "text-s1.txt"), {"alice1", "bob123", "lunch today?"})
+            File.WriteAllLines(Path.Combine(directory.Feed, "text-s1.txt"), {"alice1", "bob123", "Lunch today?"})
+            File.WriteAllText(Path.Combine(DialerSession.Folder, "messages", "N8.svm"), "<from>News Desk</from>")
             File.WriteAllLines(Path.Combine(directory.Feed, "news-7.txt"), {"News Desk", "http://news.example/7"})
 
             Dim rows As String() = Nothing
@@ -90,7 +94,7 @@ Public Class PresenceTests
             Assert.EndsWith("|news desk", rows(1))
             Dim messages As String() = System.IO.Directory.GetFiles(Path.Combine(DialerSession.Folder, "messages")).Select(Function(file) Path.GetFileName(file)).ToArray()
             Assert.Contains("N7.svm", messages)
-            Assert.Equal("lunch today?", File.ReadAllText(Path.Combine(DialerSession.Folder, "messages", Assert.Single(messages, Function(name) name.StartsWith("bob123_s1_")))).Trim())
+            Assert.Equal("Lunch today?", File.ReadAllText(Path.Combine(DialerSession.Folder, "messages", Assert.Single(messages, Function(name) name.StartsWith("bob123_s1_")))).Trim())
             Assert.DoesNotContain("Rbob123.req", messages)
             Assert.Equal("<RESPONSE>IP=127.0.0.1</RESPONSE>", directory.Page("http://phonebook.example/asp/directory_query.asp?IDq=alice1&P=secret2&Id=bob123"))
             Assert.Empty(System.IO.Directory.GetFiles(directory.Feed, "text-*"))
@@ -191,6 +195,23 @@ Public Class PresenceTests
                 session.WaitUntil(Function() session.Dialer.StatusBox.Text = "Connected")
             End Using
             session.WaitUntil(Function() session.Dialer.LineButton1.Text = "" And session.Dialer.IncomingLabel1.BackColor = Drawing.Color.Silver)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnswerOnAnotherLineAnswersThatLineWhileAPeerToPeerCallRings()
+        Using session As New DialerSession(Sub() DialerSession.SaveAccount(0, "Work")), phone As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+            session.WaitUntil(Function() session.Dialer.RegisterBox.Text = "1 of 1 Accounts Registered")
+            session.SendSip(phone, "INVITE", "555", "first")
+            session.WaitUntil(Function() session.Dialer.LineButton1.Text = "Answer")
+            session.Press(session.Dialer.LineButton1)
+            Using caller As New TcpClient("127.0.0.1", session.TapiPort)
+                session.WaitUntil(Function() session.Dialer.IncomingLabel1.Text.EndsWith("JalsaRel P2P"))
+                session.SendSip(phone, "INVITE", "777", "second")
+                session.WaitUntil(Function() session.Dialer.LineButton2.Text = "Answer")
+                session.Press(session.Dialer.LineButton2)
+                session.WaitUntil(Function() CType(session.DialerField("CallConnected"), Boolean())(2))
+            End Using
         End Using
     End Sub
 

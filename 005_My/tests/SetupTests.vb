@@ -47,12 +47,17 @@ Public Class SetupTests
                         Sub(recorder)
                             DialerSession.Click(recorder.RecordButton)
                             Thread.Sleep(1000)
+                            recorder.txtAnswerMachineFile.Text = ""
+                            DialerSession.Click(recorder.btnOK)
+                            Assert.True(recorder.Visible)
+                            recorder.txtAnswerMachineFile.Text = greeting
                             DialerSession.Click(recorder.btnOK)
                         End Sub)
                     DialerSession.Click(setup.btnGreeting)
                     DialerSession.Click(setup.btnOK)
                 End Sub)
             session.Press(session.Dialer.btnSetup)
+            Assert.Equal({"The new recording could not be saved, please make sure it is not in use"}, session.MessageBoxTexts)
             Assert.InRange(New FileInfo(greeting).Length, 16000, 40000)
             Assert.Equal(greeting, GetSetting("JalsaRelVOIP", "account0", "answergreeting"))
         End Using

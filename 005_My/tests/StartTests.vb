@@ -46,7 +46,7 @@ Public Class StartTests
                            SaveSetting("JalsaRelVOIP", "prefix", "areacode", "022")
                        End Sub)
             For Each expansion As String() In {({"0221234567", "0047221234567"}), ({"15551234", "0015551234"}), ({"2345678", "0047222345678"}),
-                                               ({"0311234567", "0047311234567"}), ({"00441234567", "00441234567"})}
+                                               ({"0311234567", "0047311234567"}), ({"00441234567", "00441234567"}), ({"bob@sip.example", "bob@sip.example"})}
                 Assert.Equal(expansion(1), session.CallDialer("CreateFullNumber", expansion(0)))
             Next
         End Using

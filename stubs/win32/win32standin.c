@@ -30,4 +30,4 @@ int ReleaseDC(int hwnd, int hdc) { return 1; }
 int GetDeviceCaps(int hdc, int index) { return (index == 88 || index == 90) ? 96 : 0; }
 
 /* winmm: there is no sound device, so nothing is played. */
-long long sndPlaySoundA(const char *sound, long long flags) { return 0; }
+int sndPlaySoundA(const char *sound, unsigned int flags) { return 0; }
