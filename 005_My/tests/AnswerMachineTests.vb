@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' J7 answer machine and J8 messages.
+''' The answer machine and the messages it keeps.
 ''' </summary>
 Public Class AnswerMachineTests
 

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' J4 dial out, J5 in-call controls, J6 incoming call and J14 dial request.
+''' Dialling out, the in-call controls, incoming calls and dial requests.
 ''' </summary>
 Public Class CallTests
 

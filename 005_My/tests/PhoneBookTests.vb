@@ -1,5 +1,5 @@
 ''' <summary>
-''' J9 phone book and J10 call log.
+''' The phone book and the call log.
 ''' </summary>
 Public Class PhoneBookTests
 

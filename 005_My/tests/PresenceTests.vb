@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' J11 presence and J12 P2P calls, against the directory stand-in.
+''' Presence and P2P calls, against the directory stand-in.
 ''' </summary>
 Public Class PresenceTests
 

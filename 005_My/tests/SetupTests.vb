@@ -1,5 +1,5 @@
 ''' <summary>
-''' J2 setup and J3 register.
+''' Setup and registration.
 ''' </summary>
 Public Class SetupTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J1 start and J15 the settings file.
+''' The start and the settings file.
 ''' </summary>
 Public Class StartTests
 

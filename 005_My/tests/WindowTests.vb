@@ -1,5 +1,5 @@
 ''' <summary>
-''' J13 window and tray.
+''' The window and the tray icon.
 ''' </summary>
 Public Class WindowTests
 
