@@ -4,9 +4,9 @@
 # stand-in on the PATH, and runs the dialer under Mono.
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
-dotnet build "$root/005_My/src/App.vbproj" -nologo -v quiet
+dotnet build "$root/App/src/App.vbproj" -nologo -v quiet
 dotnet build "$root/stubs/directory/DirectoryServer.vbproj" -nologo -v quiet
-app="$root/005_My/src/bin/Debug/net48"
+app="$root/App/src/bin/Debug/net48"
 port="${DIRECTORY_STANDIN_PORT:-8089}"
 feed="${DIRECTORY_FEED:-$app/directory-feed}"
 mkdir -p "$feed"

@@ -6,7 +6,7 @@ dotnet build VoIP.slnx -nologo -v quiet
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48"
 # The program keeps its files beside the running executable, so its tests run from a copy of the
 # runner in their own folder; HOME keeps the settings (Mono's registry) apart from the user's.
-tests=005_My/tests/bin/Debug/net48
+tests=App/tests/bin/Debug/net48
 cp "$runner"/* "$tests"/
 export HOME="$(mktemp -d)" MONO_IOMAP=all
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c "

@@ -1,5 +1,5 @@
 /*
- * Stand-in for the Win32 DLLs that 005_My declares (User32, user32, kernel32.dll, gdi32,
+ * Stand-in for the Win32 DLLs that App declares (User32, user32, kernel32.dll, gdi32,
  * winmm.dll). Mono maps those names to this library through the <dllmap> entries in the
  * program's App.config. Each function answers as a Windows desktop at rest would: a Windows
  * folder that holds no licence file, 96 dots per inch, success for the window calls, no sound.
