@@ -25,7 +25,7 @@ Partial Public Class addeditphonebookentry
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents txtPhoneNumber As System.Windows.Forms.TextBox
     Friend WithEvents txtName As System.Windows.Forms.TextBox
-    Friend WithEvents fadfdaf As System.Windows.Forms.Label
+    Friend WithEvents NameLabel As System.Windows.Forms.Label
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
     'Do not modify it using the code editor.
@@ -43,7 +43,7 @@ Partial Public Class addeditphonebookentry
         Me.btnCancel = New System.Windows.Forms.Button
         Me.txtPhoneNumber = New System.Windows.Forms.TextBox
         Me.txtName = New System.Windows.Forms.TextBox
-        Me.fadfdaf = New System.Windows.Forms.Label
+        Me.NameLabel = New System.Windows.Forms.Label
         Me.Label22 = New System.Windows.Forms.Label
         Me.chkFavourite = New System.Windows.Forms.CheckBox
         Me.txtRingtone = New System.Windows.Forms.TextBox
@@ -89,13 +89,13 @@ Partial Public Class addeditphonebookentry
         Me.txtName.Size = New System.Drawing.Size(211, 20)
         Me.txtName.TabIndex = 0
         '
-        'fadfdaf
+        'NameLabel
         '
-        Me.fadfdaf.Location = New System.Drawing.Point(4, 10)
-        Me.fadfdaf.Name = "fadfdaf"
-        Me.fadfdaf.Size = New System.Drawing.Size(80, 16)
-        Me.fadfdaf.TabIndex = 106
-        Me.fadfdaf.Text = "Name:"
+        Me.NameLabel.Location = New System.Drawing.Point(4, 10)
+        Me.NameLabel.Name = "NameLabel"
+        Me.NameLabel.Size = New System.Drawing.Size(80, 16)
+        Me.NameLabel.TabIndex = 106
+        Me.NameLabel.Text = "Name:"
         '
         'Label22
         '
@@ -189,7 +189,7 @@ Partial Public Class addeditphonebookentry
         Me.Controls.Add(Me.chkFavourite)
         Me.Controls.Add(Me.txtPhoneNumber)
         Me.Controls.Add(Me.txtName)
-        Me.Controls.Add(Me.fadfdaf)
+        Me.Controls.Add(Me.NameLabel)
         Me.Controls.Add(Me.Label22)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.btnCancel)

@@ -232,7 +232,6 @@ Partial Public Class maindialer
         Dim FileNo As Short
         Dim value, session, timestamp As String
         Dim strURLToCall As String
-        Dim btestflag As Boolean
 
 
         InetMessages.Cancel()
@@ -257,7 +256,6 @@ Partial Public Class maindialer
                     url = ""
                     counter = LCase(Mid(value, InStr(1, value, "<oceanid>", CompareMethod.Text) + Len("<oceanid>"), InStr(1, value, "</oceanid>", CompareMethod.Text) - Len("<oceanid>") - InStr(1, value, "<oceanid>", CompareMethod.Text)))
                     If Len(counter) > 0 And LCase(counter) <> LCase(JalsaRelID) Then
-                        btestflag = False
                         If Not System.IO.File.Exists(Application.StartupPath & "\messages\R" & counter & ".req") AndAlso IsInMessagesFolder(Application.StartupPath & "\messages\R" & counter & ".req") Then
                             FileNo = FreeFile() ' Get unused file number.
                             FileOpen(FileNo, Application.StartupPath & "\messages\R" & counter & ".req", OpenMode.Output) ' Open file.
@@ -426,9 +424,9 @@ Partial Public Class maindialer
     Private Sub TapiAnswer()
 
 
-        Dim A_Call_Function As TAPI3Lib.ITBasicCallControl2
+        Dim CallControl As TAPI3Lib.ITBasicCallControl2
         Dim pMedia As TAPI3Lib.ITMediaSupport
-        Dim ComCol As Collection
+        Dim SelectedTerminals As Collection
 
         'Terminals
         Dim m_Terminal As TAPI3Lib.ITTerminal = Nothing
@@ -489,9 +487,9 @@ Partial Public Class maindialer
 
         Dim pTerminals As TAPI3Lib.ITCollection
         pTerminals = pTS.StaticTerminals
-        Dim counter13 As Integer
-        For counter13 = 1 To pTerminals.Count
-            m_Terminal = pTerminals.Item(counter13)
+        Dim TerminalIndex As Integer
+        For TerminalIndex = 1 To pTerminals.Count
+            m_Terminal = pTerminals.Item(TerminalIndex)
 
             If m_Terminal.Direction = TAPI3Lib.TERMINAL_DIRECTION.TD_RENDER And _
                     m_Terminal.MediaType = 8 Then
@@ -505,7 +503,7 @@ Partial Public Class maindialer
 
 
             End If
-        Next counter13
+        Next TerminalIndex
 
 
         If AudioOut = False Then
@@ -526,8 +524,8 @@ Partial Public Class maindialer
 
         pTerminals = pTS.StaticTerminals
 
-        For counter13 = 1 To pTerminals.Count
-            pT = pTerminals.Item(counter13)
+        For TerminalIndex = 1 To pTerminals.Count
+            pT = pTerminals.Item(TerminalIndex)
             If pT.Direction = TAPI3Lib.TERMINAL_DIRECTION.TD_CAPTURE And _
                     pT.MediaType = 8 Then
 
@@ -537,7 +535,7 @@ Partial Public Class maindialer
                     Exit For
                 End If
             End If
-        Next counter13
+        Next TerminalIndex
 
         If AudioOut = False Then
             pT = Nothing
@@ -548,21 +546,21 @@ Partial Public Class maindialer
 
         pTS = Nothing
 
-        ComCol = New Collection
-        If Not m_Terminal Is Nothing Then ComCol.Add(m_Terminal)
-        If Not pT Is Nothing Then ComCol.Add(pT)
-        If Not pMyVideoTerminal Is Nothing Then ComCol.Add(pMyVideoTerminal)
-        If Not pMyDVD Is Nothing Then ComCol.Add(pMyDVD)
+        SelectedTerminals = New Collection
+        If Not m_Terminal Is Nothing Then SelectedTerminals.Add(m_Terminal)
+        If Not pT Is Nothing Then SelectedTerminals.Add(pT)
+        If Not pMyVideoTerminal Is Nothing Then SelectedTerminals.Add(pMyVideoTerminal)
+        If Not pMyDVD Is Nothing Then SelectedTerminals.Add(pMyDVD)
 
-        SelectTerminalsOnStreams(TP_gobjReceivedCallInfo, ComCol)
+        SelectTerminalsOnStreams(TP_gobjReceivedCallInfo, SelectedTerminals)
 
 
-        For iCount = 1 To ComCol.Count
-            ComCol.Remove((1))
+        For iCount = 1 To SelectedTerminals.Count
+            SelectedTerminals.Remove((1))
         Next iCount
 
 
-        ComCol = Nothing
+        SelectedTerminals = Nothing
         pMyVideoTerminal = Nothing
 
         pTS = Nothing
@@ -583,11 +581,11 @@ Partial Public Class maindialer
         ' The call state change returns the call state if the call is connected
 
         Application.DoEvents()
-        A_Call_Function = TP_gobjReceivedCallInfo
+        CallControl = TP_gobjReceivedCallInfo
         Application.DoEvents()
-        A_Call_Function.Answer()
+        CallControl.Answer()
         Application.DoEvents()
-        A_Call_Function = Nothing
+        CallControl = Nothing
 
         Exit Sub
 errout:

@@ -517,9 +517,9 @@ Partial Public Class maindialer
             Dim csvFileName As String = Application.StartupPath & "\data\incominglog.csv"
             ' AppendText creates the file if it is missing. Each row holds caller ID, start and
             ' end, each wrapped in double quotes.
-            Dim _w As StreamWriter = File.AppendText(csvFileName)
-            _w.WriteLine("""" & logCallerID(e.LineNumber) & """,""" & logFrom(e.LineNumber) & """,""" & logTo(e.LineNumber) & """")
-            _w.Close()
+            Dim LogWriter As StreamWriter = File.AppendText(csvFileName)
+            LogWriter.WriteLine("""" & logCallerID(e.LineNumber) & """,""" & logFrom(e.LineNumber) & """,""" & logTo(e.LineNumber) & """")
+            LogWriter.Close()
 
             Me.LogList.Items.Add(logCallerID(e.LineNumber))
             Me.LogList.Items(Me.LogList.Items.Count - 1).SubItems.Add(logFrom(e.LineNumber))

@@ -264,8 +264,8 @@ Partial Public Class maindialer
         If NumberToDial.Tag = "" Then NumberToDial.SelectionStart = NumberToDial.TextLength
     End Sub
     Private Sub NumberToDial_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles NumberToDial.KeyPress
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
 
 
         ' Tag records every key, including keys rejected below.
@@ -277,14 +277,14 @@ Partial Public Class maindialer
             ' line is in use. DigitType picks in-band, RTP or SIP; any other value sends nothing.
             Case "0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c, "*"c, "#"c
 
-                If ipClient.LineInUse(CalLIndex) Then
+                If ipClient.LineInUse(CallIndex) Then
                     Select Case PSettings.DigitType
                         Case "DTMF"
-                            ipClient.SendInBandDTMF(CalLIndex, CStr(eventArgs.KeyChar))
+                            ipClient.SendInBandDTMF(CallIndex, CStr(eventArgs.KeyChar))
                         Case "RTP"
-                            ipClient.SendRTPOutofBandDTMF(CalLIndex, CStr(eventArgs.KeyChar))
+                            ipClient.SendRTPOutofBandDTMF(CallIndex, CStr(eventArgs.KeyChar))
                         Case "SIP"
-                            ipClient.SendSIPOutofBandDTMF(CalLIndex, CStr(eventArgs.KeyChar))
+                            ipClient.SendSIPOutofBandDTMF(CallIndex, CStr(eventArgs.KeyChar))
                     End Select
                 End If
 
@@ -336,9 +336,9 @@ Partial Public Class maindialer
     ''' Speed dial is ignored while the current line is busy.
     ''' </summary>
     Private Sub SpeedDial1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial1.Click
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         ' A right-button MouseDown tags the button "right" so this click is swallowed and the tag
         ' reset.
@@ -364,9 +364,9 @@ Partial Public Class maindialer
     End Sub
 
     Private Sub SpeedDial2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial2.Click
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         If SpeedDial2.Tag = "right" Then
             SpeedDial2.Tag = ""
@@ -390,9 +390,9 @@ Partial Public Class maindialer
     End Sub
 
     Private Sub SpeedDial3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial3.Click
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         If SpeedDial3.Tag = "right" Then
             SpeedDial3.Tag = ""
@@ -417,9 +417,9 @@ Partial Public Class maindialer
 
     Private Sub SpeedDial4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial4.Click
 
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         If SpeedDial4.Tag = "right" Then
             SpeedDial4.Tag = ""
@@ -444,9 +444,9 @@ Partial Public Class maindialer
 
     Private Sub SpeedDial5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial5.Click
 
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         If SpeedDial5.Tag = "right" Then
             SpeedDial5.Tag = ""
@@ -473,9 +473,9 @@ Partial Public Class maindialer
     ''' Button 6 has no right-click check, so it dials on any click.
     ''' </summary>
     Private Sub SpeedDial6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SpeedDial6.Click
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If ipClient.LineInUse(CalLIndex) Then Exit Sub
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If ipClient.LineInUse(CallIndex) Then Exit Sub
 
         NumberToDial.Text = GetSetting("JalsaRelVOIP", "speeddial", "number6", "")
         DialNumber()
@@ -548,27 +548,27 @@ Partial Public Class maindialer
             btnHangup.Tag = ""
             Exit Sub
         End If
-        Dim CalLIndex As Integer
-        CalLIndex = GetWhichLine()
-        If CallConnected(CalLIndex) Then
-            If ipClient.LineInUse(CalLIndex) Then
+        Dim CallIndex As Integer
+        CallIndex = GetWhichLine()
+        If CallConnected(CallIndex) Then
+            If ipClient.LineInUse(CallIndex) Then
                 If PSettings.EnableDebug Then ToDebug("btnHangup_Click")
                 ' The line leaves any conference and is muted both ways before it is ended or
                 ' deferred, so no audio passes in the gap.
-                ipClient.RemoveLineFromConference(CalLIndex)
-                ipClient.SetMuteInput(CalLIndex, True)
-                ipClient.SetMuteOutput(CalLIndex, True)
+                ipClient.RemoveLineFromConference(CallIndex)
+                ipClient.SetMuteInput(CallIndex, True)
+                ipClient.SetMuteOutput(CallIndex, True)
                 ' A call less than 3 seconds old since StartDialTime is not ended here; the hangup
                 ' button is disabled and DelayedStopCall ends DelayedLineToStop later, so a quick
                 ' hangup is never sent straight to the client.
                 If DateDiff(DateInterval.Second, StartDialTime, Now) < 3 Then
                     btnHangup.Enabled = False
                     StatusBox.Text = "Ending Call"
-                    DelayedLineToStop = CalLIndex
+                    DelayedLineToStop = CallIndex
                     DelayedStopCall.Start()
                     Exit Sub
                 End If
-                ipClient.EndCall(CalLIndex)
+                ipClient.EndCall(CallIndex)
                 If PSettings.EnableDebug Then ToDebug("btnHangup_Click - after EndCall")
                 btnDial.Text = "Dial"
             Else
@@ -577,12 +577,12 @@ Partial Public Class maindialer
                 StatusBox.Text = "Call Ended"
                 If PSettings.EnableDebug Then ToDebug("ipClient_CallEnded")
                 ClearStatusBoxTimer.Enabled = True
-                AnswerMachineStatus(CalLIndex) = AnswerMachineStatusCodes.Off
+                AnswerMachineStatus(CallIndex) = AnswerMachineStatusCodes.Off
                 ipClient.StopRingtoneSound()
                 If PSettings.EnableDebug Then ToDebug("ipClient_CallEnded - after StopRingtoneSound")
-                If ipClient.IsRecording(CalLIndex) Then ipClient.StopRecording(CalLIndex)
+                If ipClient.IsRecording(CallIndex) Then ipClient.StopRecording(CallIndex)
                 If PSettings.EnableDebug Then ToDebug("ipClient_CallEnded - after StopRecording")
-                If ipClient.IsSoundPlaying(CalLIndex) Then ipClient.StopSound(CalLIndex)
+                If ipClient.IsSoundPlaying(CallIndex) Then ipClient.StopSound(CallIndex)
                 If PSettings.EnableDebug Then ToDebug("ipClient_CallEnded - after StopSound")
 
                 btnDial.Text = "Dial"
@@ -592,7 +592,7 @@ Partial Public Class maindialer
                 NumberToDial.Text = ""
                 btnDial.Enabled = True
                 CheckForNewMessages()
-                CallConnected(CalLIndex) = False
+                CallConnected(CallIndex) = False
                 If PSettings.EnableDebug Then ToDebug("ipClient_CallEnded - after SetMicVolume")
             End If
         End If
