@@ -518,7 +518,7 @@ Partial Public Class maindialer
 
             StatusBox.Text = "Answer Machine : " & vbNewLine & CallerID
             Application.DoEvents()
-            AnswerMachineStatus(e.LineNumber) = 1
+            AnswerMachineStatus(e.LineNumber) = ANS_PlayingGreeting
 
 
             ' The greeting is chosen by the index of the profile whose Tag matches the one stored

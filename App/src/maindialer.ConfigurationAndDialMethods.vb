@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Threading
-Imports CodeProject.Dialog
 Imports System.Runtime.InteropServices
 
 
@@ -578,7 +577,7 @@ Partial Public Class maindialer
         End If
 
         ' No recording while AnswerMachineStatus for this line is above 0.
-        If AnswerMachineStatus(WhichLine) > 0 Then
+        If AnswerMachineStatus(WhichLine) > ANS_Idle Then
             btnRecord.ImageIndex = 3
             Exit Sub
         End If

@@ -2,7 +2,6 @@ Imports System.IO.Ports
 Imports System.Net.Mail
 Imports WOSI.NET.inTELIPhone
 Imports System.Net.Sockets
-Imports System.Net.UdpClient
 
 Partial Public Class maindialer
     Inherits System.Windows.Forms.Form
@@ -45,7 +44,7 @@ Partial Public Class maindialer
         Dim StrResult As String = ""
 
         Try
-            StrResult = CStr(AxInet1.OpenURL(strURLToCall, 0))
+            StrResult = CStr(AxInet1.OpenURL(strURLToCall, icString))
         Catch ex As Exception
         End Try
 
@@ -90,7 +89,7 @@ Partial Public Class maindialer
         Dim StrResult As String = ""
 
         Try
-            StrResult = CStr(InetRelation.OpenURL(strURLToCall, 0))
+            StrResult = CStr(InetRelation.OpenURL(strURLToCall, icString))
         Catch ex As Exception
 
         End Try
@@ -136,7 +135,7 @@ Partial Public Class maindialer
         Dim StrResult As String = ""
 
         Try
-            StrResult = CStr(InetRelation.OpenURL(strURLToCall, 0))
+            StrResult = CStr(InetRelation.OpenURL(strURLToCall, icString))
         Catch ex As Exception
 
         End Try
@@ -188,7 +187,7 @@ Partial Public Class maindialer
         Dim StrResult As String = ""
 
         Try
-            StrResult = CStr(InetRelation.OpenURL(strURLToCall, 0))
+            StrResult = CStr(InetRelation.OpenURL(strURLToCall, icString))
         Catch ex As Exception
 
         End Try
@@ -240,7 +239,7 @@ Partial Public Class maindialer
         Dim StrResult As String = ""
 
         Try
-            StrResult = CStr(InetMessages.OpenURL(strURLToCall, 0))
+            StrResult = CStr(InetMessages.OpenURL(strURLToCall, icString))
         Catch ex As Exception
 
         End Try
@@ -289,7 +288,7 @@ Partial Public Class maindialer
                         strURLToCall = strURLToCall & "&del=" & session
 
                         Try
-                            strURLToCall = CStr(InetMessages.OpenURL(strURLToCall, 0))
+                            strURLToCall = CStr(InetMessages.OpenURL(strURLToCall, icString))
                         Catch ex As Exception
 
                         End Try
@@ -310,7 +309,7 @@ Partial Public Class maindialer
         StrResult = ""
 
         Try
-            StrResult = CStr(InetMessages.OpenURL(strURLToCall, 0))
+            StrResult = CStr(InetMessages.OpenURL(strURLToCall, icString))
         Catch ex As Exception
 
         End Try

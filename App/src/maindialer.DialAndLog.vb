@@ -259,7 +259,7 @@ Partial Public Class maindialer
 		End If
 		' Mute is refused while the answering machine is handling the line or the line is idle.
 		' ImageIndex 3 is the unmuted image and 2 the muted one.
-		If AnswerMachineStatus(line) > 0 Then
+		If AnswerMachineStatus(line) > ANS_Idle Then
 			btnMute.ImageIndex = 3
 			Exit Sub
 		End If
@@ -579,9 +579,9 @@ Partial Public Class maindialer
 	End Sub
 
 	Protected Overrides Sub OnNotifyMessage(ByVal m As System.Windows.Forms.Message)
-		' &H401 is WM_USER + 1, a message defined by the application. It brings the window up and
+		' WM_USER + 1 is a message defined by the application. It brings the window up and
 		' then checks for a dial request file.
-		If m.Msg = &H401 Then
+		If m.Msg = WM_USER + 1 Then
 			If Not Me.Visible Then
 				Me.Visible = True
 			End If

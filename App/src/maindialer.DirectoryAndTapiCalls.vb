@@ -50,7 +50,7 @@ Partial Public Class maindialer
 
             ' OpenURL failures are swallowed so they reach the same fallback as an empty reply.
             Try
-                response = CStr(AxInet1.OpenURL(url, 0))
+                response = CStr(AxInet1.OpenURL(url, icString))
             Catch ex As Exception
             End Try
 
@@ -109,7 +109,7 @@ Partial Public Class maindialer
 
         Dim URL As String = ""
         Try
-            URL = CStr(AxInet1.OpenURL(Profileurl, 0))
+            URL = CStr(AxInet1.OpenURL(Profileurl, icString))
         Catch
         End Try
 
@@ -393,8 +393,7 @@ Partial Public Class maindialer
         ' terminal search, so as written this always yields 8, audio only.
         lSelectedMediaTypes = IIf(bVideoCapable Or bVideoSendCapable, 8 Or 32768, 8)
 
-        'Address type 16 is an IP address
-        TP_GobjCall = TP_gobjOrigAddress.CreateCall(IPDestination, 16, lSelectedMediaTypes)
+        TP_GobjCall = TP_gobjOrigAddress.CreateCall(IPDestination, LINEADDRESSTYPE_IPADDRESS, lSelectedMediaTypes)
 
         'Now we must explicitly select the terminals we want on the various streams
         'Select Audio terminals on the streams

@@ -410,7 +410,7 @@ Partial Public Class maindialer
             AnswerMachineCountDown(CInt(Mid(sender.name, Len(sender.name), 1))) = -1
             If PSettings.EnableDebug Then ToDebug("linebutton_mouseup - b4 pickup")
             btnDial.Enabled = False
-            AnswerMachineStatus(CInt(Mid(sender.name, Len(sender.name), 1))) = 0
+            AnswerMachineStatus(CInt(Mid(sender.name, Len(sender.name), 1))) = ANS_Idle
             LeaveMessageTimer(CInt(Mid(sender.name, Len(sender.name), 1))).Stop()
             If ipClient.IsRecording(CInt(Mid(sender.name, Len(sender.name), 1))) = True Then
                 ipClient.StopRecording(CInt(Mid(sender.name, Len(sender.name), 1)))

@@ -74,9 +74,9 @@ Partial Public Class maindialer
                 ' it back into the number of the running copy's window.
                 ltemp = SetForegroundWindow(CLng(stemp1))
                 Application.DoEvents()
-                ' Message 1025 is WM_USER + 1, a private message sent to the running copy's
+                ' WM_USER + 1 is a private message sent to the running copy's
                 ' window. The running copy receives it because it set EnableNotifyMessage.
-                SendMessage(CInt(CLng(stemp1)), 1025, 0, 0)
+                SendMessage(CInt(stemp1), WM_USER + 1, 0, 0)
                 Application.DoEvents()
             End If
             ' The tray icon is hidden before End because End stops the process at once and skips
@@ -230,9 +230,9 @@ Partial Public Class maindialer
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' If the left mouse button is down, move the form
             ReleaseCapture()   'Allow clicking and moving form to new location
-            ' ReleaseCapture followed by WM_NCLBUTTONDOWN with wParam 2 (HTCAPTION) makes Windows
+            ' ReleaseCapture followed by WM_NCLBUTTONDOWN with HTCAPTION makes Windows
             ' treat the press as a title-bar drag, so the form can be moved by dragging its body.
-            lReturnValue = SendMessage(Me.Handle.ToInt32, CInt(WM_NCLBUTTONDOWN), 2, 0)
+            lReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
         End If
 
         cBlnDragging = False
@@ -552,7 +552,7 @@ Partial Public Class maindialer
         If Not popupIncomingCall(e.LineNumber) Is Nothing Then
             popupIncomingCall(e.LineNumber).Dispose()
         End If
-        AnswerMachineStatus(e.LineNumber) = 0
+        AnswerMachineStatus(e.LineNumber) = ANS_Idle
         LeaveMessageTimer(e.LineNumber).Stop()
         ipClient.StopRingtoneSound() ' stop sound
         If PSettings.EnableDebug = True Then ToDebug("ipClient_CallEnded - after StopRingtoneSound")

@@ -559,7 +559,7 @@ Partial Public Class maindialer
             ipClient.StopRecording(sender.interval - 1000)
 
             'set the current status to complete.
-            AnswerMachineStatus(sender.interval - 1000) = 4
+            AnswerMachineStatus(sender.interval - 1000) = ANS_PlayingTimeOut
 
             'play timeout.wav and then we're done....
             ipClient.PlaySound(sender.interval - 1000, Application.StartupPath & "\voice\timeout.wav")
