@@ -304,7 +304,7 @@ Public Class frmJalsaRelAccount
     ByVal oceanIP As String) As String
         Dim URL As String
         Dim Profileurl As String
-        Dim Sucessful As Boolean
+        Dim Successful As Boolean
         Dim Status As String
 
         Status = ""
@@ -348,10 +348,10 @@ Public Class frmJalsaRelAccount
 
         End Try
 
-        Sucessful = True
+        Successful = True
 
-        If URL = "" Then Sucessful = False
-        If InStr(URL, "<RESPONSE>") = 0 Then Sucessful = False
+        If URL = "" Then Successful = False
+        If InStr(URL, "<RESPONSE>") = 0 Then Successful = False
 
         If InStr(URL, "<RESPONSE>OK</RESPONSE>") > 0 Then
             'ok
@@ -359,12 +359,12 @@ Public Class frmJalsaRelAccount
             If InStr(URL, "<RESPONSE>ERROR</RESPONSE>") > 0 Then
                 Status = "If you used this id before, then you have entered an invalid password and/or email address." & vbCrLf & "If you are entering a new ID then this ID/and or email address already exists."
             Else
-                Sucessful = False
+                Successful = False
             End If
 
         End If
 
-        If Not Sucessful Then
+        If Not Successful Then
             Status = "Could not connect to internet, please check connection"
         End If
 
@@ -373,7 +373,7 @@ Public Class frmJalsaRelAccount
     End Function
 
     Private Function GetIPAddress(ByVal Adapter As String) As String
-        Dim Sucessful As Boolean
+        Dim Successful As Boolean
         Dim IPAddress As String
         Dim Result As String
         Dim URL As String
@@ -392,12 +392,12 @@ Public Class frmJalsaRelAccount
 
         End Try
 
-        Sucessful = True
+        Successful = True
 
-        If Result = "" Then Sucessful = False
-        If InStr(Result, "<IP_ADDRESS>") = 0 Then Sucessful = False
+        If Result = "" Then Successful = False
+        If InStr(Result, "<IP_ADDRESS>") = 0 Then Successful = False
 
-        If Sucessful Then
+        If Successful Then
             IPAddress = Mid(Result, InStr(Result, "<IP_ADDRESS>") + 12)
             IPAddress = Mid(IPAddress, 1, InStr(IPAddress, "<") - 1)
         Else

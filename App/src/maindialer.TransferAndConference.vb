@@ -101,7 +101,7 @@ Partial Public Class maindialer
     ''' conference is left alone here.
     ''' </summary>
     Private Sub btnXfer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnXfer.MouseUp
-        Dim WL As Integer
+        Dim WhichLine As Integer
         Dim sTrans As Integer
 
         'Remove the highlight on the transfer button
@@ -110,11 +110,11 @@ Partial Public Class maindialer
 
         'Allow only one party to be on transfer, also tag this incoming call so that it
         'can be removed from conference after transfer is used
-        WL = GetWhichLine()
+        WhichLine = GetWhichLine()
         sTrans = 0
         ' Nothing happens unless the selected line has a call.
-        If ipClient.LineInUse(WL) Then
-            Select Case WL
+        If ipClient.LineInUse(WhichLine) Then
+            Select Case WhichLine
                 Case 1
                     ' A conference line cannot go on transfer hold; it must leave the conference
                     ' first.
@@ -126,7 +126,7 @@ Partial Public Class maindialer
                         IncomingLabel1.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         ' Clearing the tag lets the next press put this line on hold again.
                         IncomingLabel1.Tag = ""
                     Else
@@ -145,7 +145,7 @@ Partial Public Class maindialer
                         IncomingLabel1.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel1.BackColor = Color.FromArgb(255, 0, 0)
@@ -161,7 +161,7 @@ Partial Public Class maindialer
                         IncomingLabel2.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel2.Tag = ""
                     Else
 
@@ -176,7 +176,7 @@ Partial Public Class maindialer
                         IncomingLabel2.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel2.BackColor = Color.FromArgb(255, 0, 0)
@@ -190,7 +190,7 @@ Partial Public Class maindialer
                         IncomingLabel3.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel3.Tag = ""
                     Else
                         'Don't start a new transfer if already on one.....
@@ -204,7 +204,7 @@ Partial Public Class maindialer
                         IncomingLabel3.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel3.BackColor = Color.FromArgb(255, 0, 0)
@@ -218,7 +218,7 @@ Partial Public Class maindialer
                         IncomingLabel4.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel4.Tag = ""
                     Else
                         'Don't start a new transfer if already on one.....
@@ -232,7 +232,7 @@ Partial Public Class maindialer
                         IncomingLabel4.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel4.BackColor = Color.FromArgb(255, 0, 0)
@@ -246,7 +246,7 @@ Partial Public Class maindialer
                         IncomingLabel5.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel5.Tag = ""
                     Else
 
@@ -261,7 +261,7 @@ Partial Public Class maindialer
                         IncomingLabel5.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel5.BackColor = Color.FromArgb(255, 0, 0)
@@ -275,7 +275,7 @@ Partial Public Class maindialer
                         IncomingLabel6.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel6.Tag = ""
                     Else
 
@@ -290,7 +290,7 @@ Partial Public Class maindialer
                         IncomingLabel6.Tag = "trans"
 
                         'Add it's leg to conference
-                        ipClient.AddLineToConference(2, WL)
+                        ipClient.AddLineToConference(2, WhichLine)
 
                         'Set it's background color to show it is on transfer
                         IncomingLabel6.BackColor = Color.FromArgb(255, 0, 0)
@@ -347,16 +347,16 @@ Partial Public Class maindialer
     ''' hold can speak once it joins.
     ''' </summary>
     Private Sub btnConf_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnConf.MouseUp
-        Dim WL As Integer
+        Dim WhichLine As Integer
 
         'UnHighlight the conference button
         sender.imageindex = 0
 
-        WL = GetWhichLine()
+        WhichLine = GetWhichLine()
         ' Nothing happens unless the selected line has a call.
-        If ipClient.LineInUse(WL) Then
+        If ipClient.LineInUse(WhichLine) Then
 
-            Select Case WL
+            Select Case WhichLine
                 Case 1
                     ' A line on transfer hold must be released with the transfer button before it
                     ' can join.
@@ -367,14 +367,14 @@ Partial Public Class maindialer
                         IncomingLabel1.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel1.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel1.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel1.BackColor = Color.FromArgb(218, 218, 197)
@@ -388,14 +388,14 @@ Partial Public Class maindialer
                         IncomingLabel2.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel2.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel2.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel2.BackColor = Color.FromArgb(218, 218, 197)
@@ -408,14 +408,14 @@ Partial Public Class maindialer
                         IncomingLabel3.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel3.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel3.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel3.BackColor = Color.FromArgb(218, 218, 197)
@@ -428,14 +428,14 @@ Partial Public Class maindialer
                         IncomingLabel4.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel4.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel4.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel4.BackColor = Color.FromArgb(218, 218, 197)
@@ -448,14 +448,14 @@ Partial Public Class maindialer
                         IncomingLabel5.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel5.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel5.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel5.BackColor = Color.FromArgb(218, 218, 197)
@@ -468,14 +468,14 @@ Partial Public Class maindialer
                         IncomingLabel6.BackColor = Color.FromArgb(192, 255, 255)
 
                         'Remove it from conference
-                        ipClient.RemoveLineFromConference(WL)
+                        ipClient.RemoveLineFromConference(WhichLine)
                         IncomingLabel6.Tag = ""
                     Else
                         'Set this line in conference
                         IncomingLabel6.Tag = "conf"
 
                         'Add it to conference
-                        ipClient.AddLineToConference(1, WL)
+                        ipClient.AddLineToConference(1, WhichLine)
 
                         'Set the label color to show it is on conference
                         IncomingLabel6.BackColor = Color.FromArgb(218, 218, 197)
@@ -604,11 +604,11 @@ Partial Public Class maindialer
     Handles PhoneListBox.AfterSelect
         ' A node's Tag starts with a two-letter kind: TT or TM for a phone number, SD for a
         ' directory ID. The rest of the tag is the value.
-        Dim WL As Long
+        Dim WhichLine As Long
 
-        WL = GetWhichLine()
+        WhichLine = GetWhichLine()
         ' While the selected line is busy, selecting a node leaves the dial box untouched.
-        If ipClient.LineInUse(WL) Then Exit Sub
+        If ipClient.LineInUse(WhichLine) Then Exit Sub
         If Mid(e.Node.Tag, 1, 2) = "TT" Or Mid(e.Node.Tag, 1, 2) = "TM" Then
             ' For example, the Tag "TM 555 0100 " puts "555 0100" in the box. A tag with only
             ' blanks after the kind changes nothing.
@@ -627,12 +627,12 @@ Partial Public Class maindialer
 
         'dial from the phonebook tree
         Dim TheNumber As String
-        Dim WL As Long ' Which line
+        Dim WhichLine As Long
 
         If Mid(PhoneListBox.SelectedNode.Tag, 1, 2) = "TT" Or Mid(PhoneListBox.SelectedNode.Tag, 1, 2) = "TM" Then
-            WL = GetWhichLine()
+            WhichLine = GetWhichLine()
             ' A busy line is not redialled.
-            If ipClient.LineInUse(WL) Then Exit Sub
+            If ipClient.LineInUse(WhichLine) Then Exit Sub
 
             DialNumber()
         ElseIf Mid(PhoneListBox.SelectedNode.Tag, 1, 2) = "SD" Then
@@ -643,8 +643,8 @@ Partial Public Class maindialer
                 Exit Sub
             End If
 
-            WL = GetWhichLine()
-            If ipClient.LineInUse(WL) Then Exit Sub
+            WhichLine = GetWhichLine()
+            If ipClient.LineInUse(WhichLine) Then Exit Sub
 
             ' The lookup gives back either a number or, when longer than 20 characters, a message
             ' to show instead of dialling.
