@@ -62,21 +62,20 @@ Partial Public Class maindialer
         ' GetProcessesByName returns a zero-based array, so an upper bound above 0 means at least
         ' two processes with this name, this one included.
         If UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then
-            Dim stemp1 As String = ""
+            Dim RunningCopyHandle As String = ""
             ' The first copy stores its window handle under this key at startup. If no value is
             ' stored, the default "" is returned and the user only gets the message box.
-            stemp1 = GetSetting("JalsaRelVOIP", "startup", "mainhwnd", "")
-            If stemp1 = "" Then
+            RunningCopyHandle = GetSetting("JalsaRelVOIP", "startup", "mainhwnd", "")
+            If RunningCopyHandle = "" Then
                 MsgBox("You can only run 1 copy of this program at the same time")
             Else
-                Dim ltemp As Long
                 ' The handle was saved as a decimal string from Me.Handle.ToString, so CLng turns
                 ' it back into the number of the running copy's window.
-                ltemp = SetForegroundWindow(CLng(stemp1))
+                SetForegroundWindow(CLng(RunningCopyHandle))
                 Application.DoEvents()
                 ' WM_USER + 1 is a private message sent to the running copy's
                 ' window. The running copy receives it because it set EnableNotifyMessage.
-                SendMessage(CInt(stemp1), WM_USER + 1, 0, 0)
+                SendMessage(CInt(RunningCopyHandle), WM_USER + 1, 0, 0)
                 Application.DoEvents()
             End If
             ' The tray icon is hidden before End because End stops the process at once and skips
@@ -224,7 +223,6 @@ Partial Public Class maindialer
 
 #Region "Form Movements"
     Private Sub maindialer_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-        Dim lReturnValue As Long
         ' cBlnDragging is True only while the move below is running.
         cBlnDragging = True
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -232,7 +230,7 @@ Partial Public Class maindialer
             ReleaseCapture()   'Allow clicking and moving form to new location
             ' ReleaseCapture followed by WM_NCLBUTTONDOWN with HTCAPTION makes Windows
             ' treat the press as a title-bar drag, so the form can be moved by dragging its body.
-            lReturnValue = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
+            SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
         End If
 
         cBlnDragging = False

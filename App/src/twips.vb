@@ -14,43 +14,38 @@ Public Class twips
 
     Public Shared Function ConvertTwipsToPixels(ByVal lngTwips As Long, _
             ByVal dirHorizontal As Boolean) As Long
-        Dim hWndActive As Integer
-        Dim lngPixels As Long
+        Dim hdcScreen As Integer
         Dim iPixelsPerInch As Integer
 
         ' Zero asks for the whole screen's device context, which must be released after reading.
-        hWndActive = GetDC(0)
+        hdcScreen = GetDC(0)
 
         If dirHorizontal Then
-            iPixelsPerInch = GetDeviceCaps(hWndActive, WU_LOGPIXELSX)
+            iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSX)
         Else
-            iPixelsPerInch = GetDeviceCaps(hWndActive, WU_LOGPIXELSY)
+            iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSY)
         End If
 
-        hWndActive = ReleaseDC(0, hWndActive)
+        hdcScreen = ReleaseDC(0, hdcScreen)
         ' The / operator divides as Double, so the result is rounded when stored as Long; at 96
         ' pixels per inch, 1440 twips gives 96 pixels and 20 twips gives 1.33, stored as 1.
-        lngPixels = lngTwips / 1440 * iPixelsPerInch
-        ConvertTwipsToPixels = lngPixels
+        ConvertTwipsToPixels = lngTwips / 1440 * iPixelsPerInch
     End Function
 
     Public Shared Function ConvertPixelsToTwips(ByVal lngPixels As Long, _
             ByVal dirHorizontal As Boolean) As Long
-        Dim hWndActive, iPixelsPerInch As Integer
-        Dim lngTwips As Long
+        Dim hdcScreen, iPixelsPerInch As Integer
         '/* 1440 is the number of Twips per Logical Inch */
         Dim TWIPS_PER_INCH As Integer = 1440
-        hWndActive = GetDC(0)
+        hdcScreen = GetDC(0)
         If dirHorizontal Then
-            iPixelsPerInch = GetDeviceCaps(hWndActive, WU_LOGPIXELSX)
+            iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSX)
         Else
-            iPixelsPerInch = GetDeviceCaps(hWndActive, WU_LOGPIXELSY)
+            iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSY)
         End If
-        hWndActive = ReleaseDC(0, hWndActive)
+        hdcScreen = ReleaseDC(0, hdcScreen)
         ' At 96 pixels per inch, 3 pixels gives 45 twips.
-        lngTwips = (lngPixels * TWIPS_PER_INCH) / iPixelsPerInch
-
-        ConvertPixelsToTwips = lngTwips
+        ConvertPixelsToTwips = (lngPixels * TWIPS_PER_INCH) / iPixelsPerInch
 
     End Function
 
