@@ -186,7 +186,7 @@ Partial Public Class maindialer
 			' The call is not placed here. This only sets the status, marks Hangup with the
 			' "interdialtimer" tag and starts InterDialDelayTimer, so Hangup can still be pressed
 			' during the delay.
-			btnHangup.Tag = CObj("interdialtimer")
+			btnHangup.Tag = "interdialtimer"
 			btnHangup.Enabled = True
 			InterDialDelayTimer.Enabled = True
 		ElseIf btnDial.Text = "Answer" Then
