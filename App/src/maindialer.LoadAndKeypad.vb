@@ -73,8 +73,8 @@ Partial Public Class maindialer
                 ' it back into the number of the running copy's window.
                 SetForegroundWindow(CLng(RunningCopyHandle))
                 Application.DoEvents()
-                ' WM_USER + 1 is a private message sent to the running copy's
-                ' window. The running copy receives it because it set EnableNotifyMessage.
+                ' WM_USER + 1 is a private message sent to the running copy's window. The running
+                ' copy receives it because it set EnableNotifyMessage.
                 SendMessage(CInt(RunningCopyHandle), WM_USER + 1, 0, 0)
                 Application.DoEvents()
             End If

@@ -26,7 +26,7 @@ Public Class twips
             iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSY)
         End If
 
-        hdcScreen = ReleaseDC(0, hdcScreen)
+        ReleaseDC(0, hdcScreen)
         ' The / operator divides as Double, so the result is rounded when stored as Long; at 96
         ' pixels per inch, 1440 twips gives 96 pixels and 20 twips gives 1.33, stored as 1.
         ConvertTwipsToPixels = lngTwips / 1440 * iPixelsPerInch
@@ -43,7 +43,7 @@ Public Class twips
         Else
             iPixelsPerInch = GetDeviceCaps(hdcScreen, WU_LOGPIXELSY)
         End If
-        hdcScreen = ReleaseDC(0, hdcScreen)
+        ReleaseDC(0, hdcScreen)
         ' At 96 pixels per inch, 3 pixels gives 45 twips.
         ConvertPixelsToTwips = (lngPixels * TWIPS_PER_INCH) / iPixelsPerInch
 
